@@ -1,0 +1,38 @@
+Public Class Thread_Blinker
+    Private _Stop As Boolean = False
+    Private _ShowHide As Boolean = True
+
+    Private _MyControl As System.Windows.Forms.ToolStripStatusLabel
+    Private _MyText As String
+
+    Sub New(ByVal MyControl As System.Windows.Forms.ToolStripStatusLabel, ByVal MyText As String)
+        _MyControl = MyControl
+        _MyText = MyText
+    End Sub
+
+    Sub Blinktext()
+        Dim TimeOld As Integer = Now.Millisecond
+        ' Runs until StopBlink sets _Stop.
+        Do While _Stop = False
+            ' Now.Millisecond restarts at 0 every second, so a start above 599 toggles on the next
+            ' pass instead of waiting for a value it may never reach.
+            If TimeOld + 300 < Now.Millisecond Or TimeOld > 599 Then
+                ' _ShowHide starts True, so the first toggle shows the text.
+                If _ShowHide Then
+                    _ShowHide = False
+                    _MyControl.Text = _MyText
+                Else
+                    _ShowHide = True
+                    _MyControl.Text = ""
+                End If
+                TimeOld = Now.Millisecond
+            End If
+        Loop
+    End Sub
+
+    Sub StopBlink()
+        _Stop = True
+    End Sub
+
+
+End Class
