@@ -109,17 +109,17 @@ Module MyFunctions
 
     ''' <summary>
     ''' RevertMerge runs first, so only one of tsSelection or tsFilesList is merged into tsMain at a
-    ''' time.
+    ''' time. With nothing merged yet Mono throws ArgumentNullException there, which is passed over.
     ''' </summary>
     Public Sub EnableItems(ByVal MDIKid As Boolean)
 
         Try
             If MDIKid = True Then
-                ToolStripManager.RevertMerge(ToolStripManager.FindToolStrip("tsMain"))
+                Try : ToolStripManager.RevertMerge(ToolStripManager.FindToolStrip("tsMain")) : Catch ex As ArgumentNullException : End Try
                 ToolStripManager.Merge(ToolStripManager.FindToolStrip("tsSelection") _
                     , ToolStripManager.FindToolStrip("tsMain"))
             Else
-                ToolStripManager.RevertMerge(ToolStripManager.FindToolStrip("tsMain"))
+                Try : ToolStripManager.RevertMerge(ToolStripManager.FindToolStrip("tsMain")) : Catch ex As ArgumentNullException : End Try
                 ToolStripManager.Merge(ToolStripManager.FindToolStrip("tsFilesList") _
                     , ToolStripManager.FindToolStrip("tsMain"))
             End If

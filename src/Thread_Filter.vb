@@ -39,13 +39,13 @@ Public Class Thread_Filter
     Private MySortedColumn As DataGridViewColumn
     Dim MyCol As DataGridViewColumn
     Private MyDropdown As ToolStripDropDownButton
-    Private MySortOrder As ComponentModel.ListSortDirection = ListSortDirection.Ascending
+    Private MySortOrder As ListSortDirection = ListSortDirection.Ascending
 
     Sub New(ByVal MyChild As Form)
         Try
             MyMDIChild = MyChild
             MyMain = Application.OpenForms("f_Main")
-            MyDGV = get_RealDataGrid(MyMDIChild, "lstDetail")
+            MyDGV = RealDataGrid(MyMDIChild, "lstDetail")
 
             MySortedColumn = MyDGV.Columns(0)
             ' Needs a status strip "ssTAM" holding "tsFilter", "tslStatus" and
@@ -148,9 +148,9 @@ Public Class Thread_Filter
         Try
             MySortedColumn = MyColumn
             If MyDGV.SortOrder = SortOrder.Ascending Then
-                MySortOrder = ComponentModel.ListSortDirection.Ascending
+                MySortOrder = ListSortDirection.Ascending
             Else
-                MySortOrder = ComponentModel.ListSortDirection.Descending
+                MySortOrder = ListSortDirection.Descending
             End If
 
             MyDGV.Sort(MyColumn, ListSortDirection.Ascending)

@@ -78,8 +78,10 @@ Public Class f_FilesList
     End Sub
 
     Private Sub f_FilesList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing this list ends the whole application.
-        Application.Exit()
+        ' Closing this list ends the whole application. Mono closes this form again from
+        ' Application.Exit, which is not passed on a second time.
+        Static Exiting As Boolean
+        If Not Exiting Then Exiting = True : Application.Exit()
     End Sub
 
     Private Sub dgvLogicalFiles_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvLogicalFiles.DoubleClick

@@ -269,7 +269,7 @@ Public Class f_Main
         End If
         tsbtnColor.Image = e.ClickedItem.Image
 
-        With MyFunctions.get_RealDataGrid(ActiveMdiChild, "lstDetail")
+        With MyFunctions.RealDataGrid(ActiveMdiChild, "lstDetail")
             .ReadOnly = Not cCorr
             .Columns.Item(0).ReadOnly = True
         End With
@@ -349,7 +349,7 @@ Public Class f_Main
     End Sub
 
     Private Sub tsmCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmCheck.Click
-        Call MyFunctions.ValidateAllCells(MyFunctions.get_RealDataGrid(ActiveMdiChild, "lstDetail"), ActiveMdiChild.Name)
+        Call MyFunctions.ValidateAllCells(MyFunctions.RealDataGrid(ActiveMdiChild, "lstDetail"), ActiveMdiChild.Name)
     End Sub
 
     Private Sub tsmTamara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmTamara.Click
@@ -417,7 +417,7 @@ Public Class f_Main
         Try
 
             If ActiveMdiChild.Name <> "f_FilesList" Then
-                MyFunctions.GoToRow(MyFunctions.get_RealDataGrid(ActiveMdiChild, "lstDetail"), tstxtSearch.ToString)
+                MyFunctions.GoToRow(MyFunctions.RealDataGrid(ActiveMdiChild, "lstDetail"), tstxtSearch.ToString)
             End If
 
         Catch ex As Exception
@@ -442,11 +442,11 @@ Public Class f_Main
 
                 Dim MyColor As Color = MyFunctions.ColorSelection ' remember last color
 
-                MyFunctions.ClearSelection(MyFunctions.get_RealDataGrid(ActiveMdiChild, "lstDetail"), MyColor)
+                MyFunctions.ClearSelection(MyFunctions.RealDataGrid(ActiveMdiChild, "lstDetail"), MyColor)
 
                 ' Clearing Chartreuse also clears LightCoral marks in the same grid.
                 If MyColor = Color.Chartreuse Then
-                    MyFunctions.ClearSelection(MyFunctions.get_RealDataGrid(ActiveMdiChild, "lstDetail"), Color.LightCoral)
+                    MyFunctions.ClearSelection(MyFunctions.RealDataGrid(ActiveMdiChild, "lstDetail"), Color.LightCoral)
                 End If
 
             End If
@@ -581,7 +581,7 @@ Public Class f_Main
                                 MyLineCount = 0
 
                                 Dim LISTHeader As DataGridView = DirectCast(ActiveMdiChild.Controls("lstHeader"), DataGridView)
-                                Dim LISTDetail As DataGridView = get_RealDataGrid(ActiveMdiChild, "lstDetail")
+                                Dim LISTDetail As DataGridView = RealDataGrid(ActiveMdiChild, "lstDetail")
                                 Dim LISTTrailer As DataGridView = DirectCast(ActiveMdiChild.Controls("lstTrailer"), DataGridView)
 
                                 ' Rows are sorted by column 0 before report record numbers are
@@ -1015,7 +1015,7 @@ Public Class f_Main
     ''' </summary>
     Private Sub tsmFixCNo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmFixCNo.Click
 
-        With MyFunctions.get_RealDataGrid(ActiveMdiChild, "lstDetail")
+        With MyFunctions.RealDataGrid(ActiveMdiChild, "lstDetail")
             With .Columns(3)
                 If CBool(.Frozen) Then
                     .Frozen = False
@@ -1093,7 +1093,7 @@ Public Class f_Main
                         GoTo Nauvadis
                     End If
 
-                    Dim MyListDetailMeta As DataGridView = get_RealDataGrid(ActiveMdiChild, "lstDetail")
+                    Dim MyListDetailMeta As DataGridView = RealDataGrid(ActiveMdiChild, "lstDetail")
 
                     Do Until MyMetaFile.EndOfStream
                         MyMetaFileName = MyMetaFile.ReadLine
@@ -1151,11 +1151,11 @@ Nauvadis:
     End Sub
 
     Private Sub tsbtnSumUpValues_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnSumUpValues.Click
-        MyFunctions.SumUpValues(MyFunctions.get_RealDataGrid(ActiveMdiChild, "lstDetail"))
+        MyFunctions.SumUpValues(MyFunctions.RealDataGrid(ActiveMdiChild, "lstDetail"))
     End Sub
 
     Private Sub tsbtnCardsInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnCardsInfo.Click
-        MyFunctions.CardsInfo(MyFunctions.get_RealDataGrid(ActiveMdiChild, "lstDetail"))
+        MyFunctions.CardsInfo(MyFunctions.RealDataGrid(ActiveMdiChild, "lstDetail"))
     End Sub
 
     Private Sub tsbtnSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnSettings.Click
@@ -1257,7 +1257,7 @@ Nauvadis:
             ' grid before it is shown.
             MatchingForm = New f_USLCC_Matching
             MatchingForm.MdiParent = Me
-            MatchingForm.GetTamaraData(MyFunctions.get_RealDataGrid(ActiveMdiChild, "lstDetail"))
+            MatchingForm.GetTamaraData(MyFunctions.RealDataGrid(ActiveMdiChild, "lstDetail"))
             MatchingForm.Show()
 
         Catch ex As Exception
@@ -1272,7 +1272,7 @@ Nauvadis:
 
     Private Sub tsbtnResize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnResize.Click
 
-        With MyFunctions.get_RealDataGrid(ActiveMdiChild, "lstDetail")
+        With MyFunctions.RealDataGrid(ActiveMdiChild, "lstDetail")
             .Cursor = Cursors.WaitCursor
             .AutoResizeColumns()
             .Cursor = Cursors.Default

@@ -29,7 +29,7 @@ Public Class f_TamaChangePop
             ' refilled too, which clears any value typed in dgvValue. If f_Main is not open this
             ' throws and ErrMsg reports it.
             MyForm = Application.OpenForms("f_Main").ActiveMdiChild
-            MyGrid = get_RealDataGrid(MyForm, "lstDetail")
+            MyGrid = RealDataGrid(MyForm, "lstDetail")
             If chkServiceDescription.Checked Then
                 FillList("lstServiceDescription")
             Else
@@ -365,7 +365,7 @@ FineOK:
             ' MyGrid points at the source grid only while the list is built and is set back to
             ' lstDetail below, because the button handlers write into lstDetail. An exception in
             ' between leaves it on dgvName's grid.
-            MyGrid = get_RealDataGrid(MyForm, dgvName)
+            MyGrid = RealDataGrid(MyForm, dgvName)
 
             lstFieldNames.Items.Clear()
             dgvValue.Columns.Clear()
@@ -390,7 +390,7 @@ FineOK:
                 Next
             End If
 
-            MyGrid = get_RealDataGrid(MyForm, "lstDetail")
+            MyGrid = RealDataGrid(MyForm, "lstDetail")
 
         Catch ex As Exception
             ErrMsg(ex.Message, "FillList")
@@ -400,12 +400,12 @@ FineOK:
     Public Function AlphaOrNumericWrap() As Char
         ' Visible is tested as well because the check box is shown only for f_TamaShow14.
         If chkServiceDescription.Visible And chkServiceDescription.Checked Then
-            Dim dgv As DataGridView = get_RealDataGrid(MyGrid.FindForm, "lstServiceDescription")
+            Dim dgv As DataGridView = RealDataGrid(MyGrid.FindForm, "lstServiceDescription")
             ' List index equals row index because FillList adds one list item per row of
             ' lstServiceDescription. Only the first character of column 4 is used.
             Return CChar(dgv.Rows(lstFieldNames.SelectedIndex).Cells(4).Value.ToString)
         Else
-            Return get_AlphaOrNumeric(lstFieldNames.SelectedIndex)
+            Return AlphaOrNumeric(lstFieldNames.SelectedIndex)
         End If
     End Function
 
