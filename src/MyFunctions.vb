@@ -1373,7 +1373,7 @@ Module MyFunctions
             Dim dgv As DataGridView
             Select Case MyForm.Name
                 Case "f_FilesList"
-                    dgv = RealDataGrid(MyForm, "dgvFilesList")
+                    dgv = RealDataGrid(MyForm, "dgvLogicalFiles")
                 Case Else
                     dgv = RealDataGrid(MyForm, "lstDetail")
             End Select
@@ -2458,7 +2458,7 @@ Module MyFunctions
             Dim MyToolStrip As ToolStrip = ToolStripManager.FindToolStrip("tsMain")
 
             MyTSBtn = CType(MyToolStrip.Items("tsMenuCheck"), ToolStripDropDownButton)
-            MyTSitem = CType(MyTSBtn.DropDownItems("tsbtnDisablecorrections"), ToolStripMenuItem)
+            MyTSitem = CType(MyTSBtn.DropDownItems("tsbtnDisableCorrections"), ToolStripMenuItem)
             If IsNothing(MyTSitem.Image) Then
                 Return True
             End If
@@ -2474,7 +2474,7 @@ Module MyFunctions
             Dim MyTSitem As ToolStripMenuItem
             Dim MyToolStrip As ToolStrip = ToolStripManager.FindToolStrip("tsMain")
             MyTSBtn = CType(MyToolStrip.Items("tsMenuCheck"), ToolStripDropDownButton)
-            MyTSitem = CType(MyTSBtn.DropDownItems("tsbtnDisablecorrections"), ToolStripMenuItem)
+            MyTSitem = CType(MyTSBtn.DropDownItems("tsbtnDisableCorrections"), ToolStripMenuItem)
 
             If value = False Then
                 'Uncheck 

@@ -20,6 +20,8 @@ Namespace My
     <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
     Private Shared Sub AutoSaveSettings(ByVal sender As Global.System.Object, ByVal e As Global.System.EventArgs)
         If My.Application.SaveMySettingsOnExit Then
+            ' Mono writes a value still at its default as empty text: each is set once so it is written.
+            For Each MyValue As Global.System.Configuration.SettingsPropertyValue In My.Settings.PropertyValues : MyValue.PropertyValue = MyValue.PropertyValue : Next
             My.Settings.Save()
         End If
     End Sub
