@@ -480,6 +480,8 @@ Public Class c_ReadFiles
           End With
           LineLength = LineString.Length
         End If
+        ' Mono: a column's MaxInputLength does not reach its cells (Windows sets it on every cell).
+        For Each c As DataGridViewTextBoxCell In .Cells : c.MaxInputLength = CType(c.OwningColumn, DataGridViewTextBoxColumn).MaxInputLength : Next
         ' Each column takes the next MaxInputLength characters. A column that would run past the
         ' end of the line gets only what is left, and the columns after it stay empty.
         For Counter2 As Integer = 1 To DgvCols
