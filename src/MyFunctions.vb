@@ -1566,6 +1566,9 @@ Module MyFunctions
         Dim CellValue As String
 
         Try
+            ' Mono raises CellValidated before it stores the typed value (Windows after): check it once stored.
+            Dim EditedCell As DataGridViewTextBoxCell = TextCell
+            If TextCell.IsInEditMode Then TextCell.DataGridView.BeginInvoke(New MethodInvoker(Sub() ValidationOnly(EditedCell, AlfaNum, MaxLength))) : Return True
 
             'Convert : NOTHING to "0000000" (Number) or spaces (Alphanumeric) in order
             'to avoid crashing of the system.

@@ -165,6 +165,9 @@ Partial Public Class f_TamaShow13
             ' longer values are left as they are.
             sMsg = ""
             iCell = lstDetail.CurrentCell
+            ' Mono raises CellValidated before it stores the typed value (Windows after): pad it once stored.
+            Dim Edited As DataGridViewTextBoxCell = iCell
+            If iCell.IsInEditMode Then BeginInvoke(New MethodInvoker(Sub() Edited.Value = CStr(Edited.Value).PadRight(Edited.MaxInputLength, " "c))) : Exit Sub
             If Not IsNothing(iCell.Value) Then sMsg = iCell.Value.ToString + ""
             If sMsg.Length < iCell.MaxInputLength Then
                 iCell.Value = sMsg.PadRight(iCell.MaxInputLength, " ")

@@ -91,6 +91,9 @@ Public Class f_TamaShow14
         Else
             tmpString = ""
             tmp = lstDetail.CurrentCell
+            ' Mono raises CellValidated before it stores the typed value (Windows after): pad it once stored.
+            Dim Edited As DataGridViewTextBoxCell = tmp
+            If tmp.IsInEditMode Then BeginInvoke(New MethodInvoker(Sub() Edited.Value = CStr(Edited.Value).PadRight(Edited.MaxInputLength, " "c))) : Exit Sub
             If Not IsNothing(tmp.Value) Then tmpString = tmp.Value.ToString + ""
             ' With correction off, a short value is padded with spaces to the column width, e.g.
             ' "12" in a 4-wide column becomes "12  ". Longer values stay as they are, and an empty
