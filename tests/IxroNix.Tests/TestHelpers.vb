@@ -26,6 +26,10 @@ Public Module Ui
                      Catch ex As Exception
                          failure = ex
                      Finally
+                         ' Forms left open make Mono crash when the runner ends.
+                         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                             f.Dispose()
+                         Next
                          finished.Set()
                      End Try
                  End Sub)
