@@ -63,6 +63,7 @@ Public Class f_OpenFile
         ShowDriveAndDir(My.Settings.PathMem)
         tsM1.ToolTipText = My.Settings.PathMem1
         tsM2.ToolTipText = My.Settings.PathMem2
+        tsSearchText.TextBox.MinimumSize = tsSearchText.Size 'Mono lays a ToolStripTextBox out 0 pixels wide otherwise.
     End Sub
 
 #Region "DragDrop"
