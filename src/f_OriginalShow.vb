@@ -39,7 +39,7 @@ Public Class f_OriginalShow
         Dim STEP_Length As Integer = 0
         Dim LineLength As Integer = 0
 
-        txtRichText.Text = OriginalFile
+        txtRichText.Text = OriginalFile.Replace(vbCrLf, vbLf) 'Mono keeps CR LF as two characters, Windows' RichTextBox as one.
         InternCount = txtRichText.Lines.Length - 1
         For I = 0 To InternCount
             Dim MyLine As String = txtRichText.Lines(I)
@@ -67,6 +67,7 @@ Public Class f_OriginalShow
             .SelectionStart = STEP_Start
             .SelectionLength = STEP_Length
             .SelectionBackColor = Color.Yellow
+            .SelectionColor = Color.Red 'Mono keeps SelectionBackColor but does not draw it.
             ' Collapsing the selection leaves the yellow mark visible and puts the caret at the
             ' block start for ScrollToCaret.
             .SelectionLength = 0
