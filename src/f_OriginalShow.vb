@@ -28,7 +28,8 @@ Public Class f_OriginalShow
     Private Sub tsbtnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnFind.Click
         Dim MyString As String = InputBox("Search: ", "Search", "")
         If Not MyString = "" Then
-            txtRichText.Find(MyString)
+            Dim Found As Integer = txtRichText.Find(MyString)
+            If Found > -1 Then txtRichText.Select(Found, MyString.Length) 'Mono's Find does not select what it finds.
         End If
     End Sub
     Private Sub FillTextAndColorize()
@@ -39,6 +40,7 @@ Public Class f_OriginalShow
         Dim STEP_Length As Integer = 0
         Dim LineLength As Integer = 0
 
+        Dim TextHandle As IntPtr = txtRichText.Handle 'Mono drops the colours set before the box has its handle.
         txtRichText.Text = OriginalFile.Replace(vbCrLf, vbLf) 'Mono keeps CR LF as two characters, Windows' RichTextBox as one.
         InternCount = txtRichText.Lines.Length - 1
         For I = 0 To InternCount

@@ -9,9 +9,9 @@ runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 cd tests/IxroNix.Tests/bin/Release
 export MONO_IOMAP=all
 if [ -n "${DISPLAY:-}" ]; then
-  mono "$runner" IxroNix.Tests.dll -parallel none -nologo "$@" | tee /tmp/ixronix-tests.log
+  mono "$runner" IxroNix.Tests.dll -parallel none -noshadow -nologo "$@" | tee /tmp/ixronix-tests.log
 else
-  xvfb-run -a -s "-screen 0 1600x1000x24" mono "$runner" IxroNix.Tests.dll -parallel none -nologo "$@" | tee /tmp/ixronix-tests.log
+  xvfb-run -a -s "-screen 0 1600x1000x24" mono "$runner" IxroNix.Tests.dll -parallel none -noshadow -nologo "$@" | tee /tmp/ixronix-tests.log
 fi
 rc=${PIPESTATUS[0]}
 total=$(grep -oP 'Total: \K[0-9]+' /tmp/ixronix-tests.log | tail -1)
