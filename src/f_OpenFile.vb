@@ -107,6 +107,7 @@ Public Class f_OpenFile
                     MyList.Add(MyFileName)
                 Next
                 'Ich nehme so, nicht Listview, da Listview nicht aus Listview zieht.
+                MouseIsDown = False 'Mono passes mouse moves on during DoDragDrop; each would start another drag.
                 lvDirectories.DoDragDrop(MyList, DragDropEffects.Copy)
             End If
             ' Cleared so one mouse press starts at most one drag.
