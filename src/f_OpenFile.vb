@@ -63,6 +63,7 @@ Public Class f_OpenFile
         ShowDriveAndDir(My.Settings.PathMem)
         tsM1.ToolTipText = My.Settings.PathMem1
         tsM2.ToolTipText = My.Settings.PathMem2
+        tsSearchText.TextBox.MinimumSize = tsSearchText.Size 'Mono lays a ToolStripTextBox out 0 pixels wide otherwise.
     End Sub
 
 #Region "DragDrop"
@@ -106,6 +107,7 @@ Public Class f_OpenFile
                     MyList.Add(MyFileName)
                 Next
                 'Ich nehme so, nicht Listview, da Listview nicht aus Listview zieht.
+                MouseIsDown = False 'Mono passes mouse moves on during DoDragDrop; each would start another drag.
                 lvDirectories.DoDragDrop(MyList, DragDropEffects.Copy)
             End If
             ' Cleared so one mouse press starts at most one drag.

@@ -10,9 +10,9 @@ cd tests/IxroNix.Tests/bin/Release
 log=$(mktemp)
 export MONO_IOMAP=all
 if [ -n "${DISPLAY:-}" ]; then
-  mono "$runner" IxroNix.Tests.dll -parallel none -nologo "$@" | tee "$log"
+  mono "$runner" IxroNix.Tests.dll -parallel none -noshadow -nologo "$@" | tee "$log"
 else
-  xvfb-run -a -s "-screen 0 1600x1000x24" mono "$runner" IxroNix.Tests.dll -parallel none -nologo "$@" | tee "$log"
+  xvfb-run -a -s "-screen 0 1600x1000x24" mono "$runner" IxroNix.Tests.dll -parallel none -noshadow -nologo "$@" | tee "$log"
 fi
 rc=${PIPESTATUS[0]}
 total=$(grep -oP 'Total: \K[0-9]+' "$log" | tail -1)
