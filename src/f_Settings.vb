@@ -113,7 +113,8 @@ Public Class f_Settings
 
         For Each i As String In ExistingNames
             For Each j As String In MyExts
-                If i = "." + j Then
+                ' Mono keeps registry key names in lower case, hence no case in the comparison.
+                If String.Compare(i, "." + j, True) = 0 Then
                     ' Removes the whole extension key, not just its shell\open branch.
                     Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree("." + j)
                     Exit For
@@ -139,11 +140,12 @@ Public Class f_Settings
         For Each k In SubKeyNames
             If k.StartsWith(".") Then
                 'Search in SettingsFileExtensions for wanted extension
-                If SettingsFileExtensions.Contains(Replace(k, ".", "")) Then
+                ' Mono keeps registry key names in lower case, hence no case in these comparisons.
+                If SettingsFileExtensions.ToLower.Contains(Replace(k, ".", "").ToLower) Then
                     'Check extension against the given values
                     Dim j As String
                     For Each j In splitSettingsFileExtensions
-                        If k = "." + j Then
+                        If String.Compare(k, "." + j, True) = 0 Then
                             'SubKey 1:
                             Dim ExtKey As Microsoft.Win32.RegistryKey = ClassesRootKey.OpenSubKey(k, False)
 
@@ -180,6 +182,9 @@ Public Class f_Settings
     Private Sub lstSettings_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles lstSettings.DataError
         ' Raised when an edited value cannot be converted to the type set on load.
         MsgBox("Value in " + lstSettings.Rows(lstSettings.CurrentRow.Index).Cells(0).Value.ToString + " is wrong.")
+        ' Mono commits the edit again each time the window is activated after the box, so the
+        ' wrong value is dropped here; otherwise the box comes back without end.
+        lstSettings.CancelEdit()
     End Sub
 
 End Class
