@@ -1,0 +1,53 @@
+''' <summary>J23: the language choice and the administrator's encoding choice.</summary>
+Public Class LanguageTests
+
+    Private Shared ReadOnly S As Global.IxroNix.My.MySettings = Global.IxroNix.My.MySettings.Default
+
+    <Fact>
+    Public Sub ChoosingALanguageAsksToRestartAndAdminPasswordIsRefused()
+        Dim oldLang = S.Language
+        Ui.Run(Sub()
+                   Try
+                       S.Language = "en-GB"
+                       Using boxes As New DialogAnswerer
+                           Dim main = Ui.StartMain()
+                           Assert.Equal("English", main.tsComboLanguage.Text)
+                           boxes.Answers.Enqueue(DialogResult.No)
+                           main.tsComboLanguage.ComboBox.SelectedIndex = 1
+                           Assert.Equal({"IxroNix | The program restarts in the new language. Go on?"}, boxes.Seen)
+                           Assert.Equal("en-GB", S.Language)
+                           boxes.Inputs.Enqueue("wrong")
+                           main.tsAdmin.PerformClick()
+                           Assert.False(main.tsComboEncoding.Enabled)
+                           Assert.False(S.Administrator)
+                           main.Close() : main.Dispose()
+                       End Using
+                   Finally
+                       S.Language = oldLang
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EachOfferedNameMapsToItsCulture()
+        Dim oldLang = S.Language
+        Ui.Run(Sub()
+                   Try
+                       Using boxes As New DialogAnswerer
+                           Dim main = Ui.StartMain()
+                           Dim cultures = {"en-GB", "de-DE", "fr-FR", "it-IT", "es-ES"}
+                           For i = 0 To cultures.Length - 1
+                               ' A name that maps to the stored culture asks nothing.
+                               S.Language = cultures(i)
+                               main.tsComboLanguage.ComboBox.SelectedIndex = i
+                               Assert.Empty(boxes.Seen)
+                           Next
+                           main.Close() : main.Dispose()
+                       End Using
+                   Finally
+                       S.Language = oldLang
+                   End Try
+               End Sub)
+    End Sub
+
+End Class

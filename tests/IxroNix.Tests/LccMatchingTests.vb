@@ -1,0 +1,192 @@
+Imports System.Reflection
+
+''' <summary>J22: US LCC matching of the active record window against a PICT CSV.</summary>
+Public Class LccMatchingTests
+
+    Private Shared ReadOnly S As Global.IxroNix.My.MySettings = Global.IxroNix.My.MySettings.Default
+
+    ''' <summary>A 1.3 record file: Smith (279) and Doe (332) are LCC rows, the 001 row is not.</summary>
+    Private Shared Function RecordFile() As String
+        Dim put = Function(l As String, off As Integer, v As String) l.Substring(0, off) & v & l.Substring(off + v.Length)
+        Dim det = Function(tp As String, name As String, dte As String, amt As String, pk As String, ae As String, inv As String)
+                      Dim d As String = put(put(put(put(Space(600), 0, "D14111111111111111"), 25, tp), 38, dte), 46, name)
+                      Return put(put(put(put(put(d, 77, amt.PadLeft(15, "0"c)), 158, pk), 209, ae), 318, inv), 92, "EUR")
+                  End Function
+        Dim lines = {put(Space(600), 0, "HPARTNER0000120240310SV01.32"),
+                     det("279", "SMITH JOHN", "20240305", "12550", "PK-SMITH", "AE-SMITH", "INV0001"),
+                     det("332", "DOE JANE", "20240306", "9000", "PK-DOE", "AE-DOE", "INV0002"),
+                     det("001", "OTHER ONE", "20240307", "500", "PK-O", "AE-O", "INV0003"),
+                     put(Space(600), 0, "T00003")}
+        Return Ui.TempFile("lcc.tam", String.Join(vbCrLf, lines) & vbCrLf)
+    End Function
+
+    Private Shared Function Pict(ByVal sep As String, ParamArray rows() As String) As String
+        Dim head = "Info;Purchasing Date;Amount;Ticket-No;Used Acct-No;FEP-Segment;Missing DBI;Currency;Agency;Remark"
+        Return Ui.TempFile("pict.csv", String.Join(vbCrLf, {head.Replace(";", sep)}.Concat(rows)) & vbCrLf)
+    End Function
+
+    ''' <summary>The main window with the record file read, and the matching window opened from it.</summary>
+    Private Shared Function OpenMatching(ByVal main As f_Main) As f_USLCC_Matching
+        main.TAMForms(0).Activate()
+        Ui.Pump()
+        main.tsbtnUS_LCC_Matching.PerformClick()
+        Ui.Pump()
+        Return Application.OpenForms.OfType(Of f_USLCC_Matching)().Last()
+    End Function
+
+    ''' <summary>Opens a PICT file by the window's own button, answering its open dialog.</summary>
+    Private Shared Sub OpenPict(ByVal f As f_USLCC_Matching, ByVal path As String)
+        Using New FileDialogAnswerer(path)
+            f.tsbtnOpenPICTFile.PerformClick()
+        End Using
+        Ui.Pump()
+    End Sub
+
+    ''' <summary>Drops dgvTAM row t on dgvPICT row p, as the Shift-drag does.</summary>
+    Private Shared Sub Drag(ByVal f As f_USLCC_Matching, ByVal t As Integer, ByVal p As Integer)
+        Dim r = f.dgvPICT.GetRowDisplayRectangle(p, False)
+        Dim pt = f.dgvPICT.PointToScreen(New Point(r.Left + 5, r.Top + r.Height \ 2))
+        Dim args As New DragEventArgs(New DataObject(t), 0, pt.X, pt.Y, DragDropEffects.Copy, DragDropEffects.Copy)
+        GetType(f_USLCC_Matching).GetMethod("dgvPICT_DragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f.dgvPICT, args})
+    End Sub
+
+    Private Shared Function Keys(ByVal g As DataGridView) As String()
+        Return g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("KeyColumn").Value)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub MatchBuildsUploadRecordFromMissingDbiAndSavesIt()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim f = OpenMatching(Ui.StartMain(RecordFile()))
+                       Dim main = CType(f.MdiParent, f_Main)
+                       Assert.Equal({"SMITHJOHN2024030512550", "DOEJANE202403069000"}, Keys(f.dgvTAM))
+                       f.tsDateFormat.SelectedIndex = 0
+                       OpenPict(f, Pict(";", "Smith John;05.03.2024;125,50;2791234567;4111;FRAMUC;PKAE;EUR;A;x",
+                                        "Doe Jane;06.03.2024;80,00;3329999999;4222;MUCFRA;PK;EUR;A;y",
+                                        "Nobody;07.03.2024;5,00;9999999999;4333;MUCFRA;PK;EUR;A;z"))
+                       Assert.Equal({"SMITHJOHN2024030512550", "DOEJANE202403068000"}, Keys(f.dgvPICT))
+                       f.tsbtnMatch.PerformClick()
+                       Assert.Contains(boxes.Seen, Function(s) s.EndsWith("All rows are matched."))
+                       Assert.Equal({"DOEJANE202403068000"}, Keys(f.dgvPICT))
+                       Assert.Equal(1, f.dgvTAM.Rows.Count)
+                       Dim up As String = Path.Combine(Path.GetTempPath(), "ixronix-upload-" & Guid.NewGuid().ToString("N"))
+                       Using New FileDialogAnswerer(up)
+                           f.tsbtnMiniUpload.PerformClick()
+                       End Using
+                       Assert.Equal({"4111;2791234567;FRAMUC;Smith John;INV0001        ;PK-SMITH         ;;;AE-SMITH         ;;;;;;;"},
+                                    File.ReadAllLines(up))
+                       File.Delete(up)
+                       main.Close() : main.Dispose()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PictKeysFollowDateFormatAndFieldSeparator()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim f = OpenMatching(Ui.StartMain(RecordFile()))
+                       Dim main = CType(f.MdiParent, f_Main)
+                       f.tsDateFormat.SelectedIndex = 1
+                       f.tsFieldSeparator.SelectedIndex = 1
+                       OpenPict(f, Pict(",", "Smith John,03/05/2024,125.50,2791234567,4111,FRAMUC,PK,EUR,A,x"))
+                       Assert.Equal({"SMITHJOHN2024030512550"}, Keys(f.dgvPICT))
+                       f.tsDateFormat.SelectedIndex = 0
+                       f.dgvPICT.Rows(0).Cells("PURCHASING_DATE").Value = "05.03.2024"
+                       f.tsbtnReGenerateKeyPICT.PerformClick()
+                       Assert.Equal({"SMITHJOHN2024030512550"}, Keys(f.dgvPICT))
+                       ' A ";" file read with "," offers to switch both separators.
+                       OpenPict(f, Pict(";", "Smith John;03/05/2024;1,00;2791234567;4111;FRAMUC;PK;EUR;A;x"))
+                       Assert.Contains(boxes.Seen, Function(s) s.Contains("different local setting"))
+                       Assert.Equal({"SMITHJOHN20240305100"}, Keys(f.dgvPICT))
+                       Assert.Empty(boxes.Seen.Where(Function(s) s.Contains("Error")))
+                       main.Close() : main.Dispose()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ManualPairIsUndoneOrMatched()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim f = OpenMatching(Ui.StartMain(RecordFile()))
+                       Dim main = CType(f.MdiParent, f_Main)
+                       f.tsDateFormat.SelectedIndex = 0
+                       OpenPict(f, Pict(";", "Doe Jane;06.03.2024;80,00;3329999999;4222;MUCFRA;PK;EUR;A;y"))
+                       Drag(f, 1, 0)
+                       Assert.Equal({"DOEJANE202403069000"}, Keys(f.dgvPICT))
+                       Assert.Equal(S.MatchMarkerColor, f.dgvTAM.Rows(1).DefaultCellStyle.BackColor)
+                       f.tsbtnUndo.PerformClick()
+                       Assert.Equal({"DOEJANE202403068000"}, Keys(f.dgvPICT))
+                       Assert.Equal(Color.Empty, f.dgvTAM.Rows(1).DefaultCellStyle.BackColor)
+                       Assert.Equal("1 changes undone.", f.tsStatusLabel.Text)
+                       Drag(f, 1, 0)
+                       f.tsbtnMatch.PerformClick()
+                       Assert.Equal(0, f.dgvPICT.Rows.Count)
+                       Dim up = f.dgvMini.Rows(0).Cells
+                       Assert.Equal({"3329999999", "INV0002        ", "PK-DOE", Nothing},
+                                    {up("TicketNumber").Value, up("InvoiceNumber").Value, CStr(up("PK").Value).Trim, up("AE").Value})
+                       main.Close() : main.Dispose()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AirlineCodesChooseTheRecordRows()
+        Dim old = S.MatchMakingAirlines
+        Ui.Run(Sub()
+                   Try
+                       Using boxes As New DialogAnswerer
+                           Dim main = Ui.StartMain(RecordFile())
+                           Dim f = OpenMatching(main)
+                           boxes.Inputs.Enqueue("526, 332")
+                           f.tsbtnLCCs.PerformClick()
+                           Assert.Contains(boxes.Seen, Function(s) s.EndsWith("input"))
+                           Assert.Equal("526, 332", S.MatchMakingAirlines)
+                           boxes.Inputs.Enqueue("")
+                           f.tsbtnLCCs.PerformClick()
+                           Assert.Equal("526, 332", S.MatchMakingAirlines)
+                           Assert.Equal({"DOEJANE202403069000"}, Keys(OpenMatching(main).dgvTAM))
+                           main.Close() : main.Dispose()
+                       End Using
+                   Finally
+                       S.MatchMakingAirlines = old
+                   End Try
+               End Sub)
+    End Sub
+
+End Class
+
+''' <summary>
+''' Answers the next open or save dialog (Mono's FileDialog form) with the given path: a timer that
+''' finds the modal dialog form, types the path into its file name box and presses its button.
+''' </summary>
+Public Class FileDialogAnswerer
+    Implements IDisposable
+
+    Private WithEvents Ticker As New Timer With {.Interval = 50}
+    Private ReadOnly Answer As String
+
+    Public Sub New(ByVal path As String)
+        Answer = path
+        Ticker.Start()
+    End Sub
+
+    Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
+        Const F As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+            Dim owner = form.GetType().GetField("owner", F)
+            If Not form.Visible OrElse owner Is Nothing OrElse Not TypeOf owner.GetValue(form) Is FileDialog Then Continue For
+            Dim dlg = owner.GetValue(form)
+            Ticker.Stop()
+            CType(GetType(FileDialog).GetField("fileNameComboBox", F).GetValue(dlg), ComboBox).Text = Answer
+            CType(GetType(FileDialog).GetField("openSaveButton", F).GetValue(dlg), Button).PerformClick()
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ticker.Dispose()
+    End Sub
+
+End Class
