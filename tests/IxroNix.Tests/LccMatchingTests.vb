@@ -157,36 +157,3 @@ Public Class LccMatchingTests
     End Sub
 
 End Class
-
-''' <summary>
-''' Answers the next open or save dialog (Mono's FileDialog form) with the given path: a timer that
-''' finds the modal dialog form, types the path into its file name box and presses its button.
-''' </summary>
-Public Class FileDialogAnswerer
-    Implements IDisposable
-
-    Private WithEvents Ticker As New Timer With {.Interval = 50}
-    Private ReadOnly Answer As String
-
-    Public Sub New(ByVal path As String)
-        Answer = path
-        Ticker.Start()
-    End Sub
-
-    Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
-        Const F As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
-        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
-            Dim owner = form.GetType().GetField("owner", F)
-            If Not form.Visible OrElse owner Is Nothing OrElse Not TypeOf owner.GetValue(form) Is FileDialog Then Continue For
-            Dim dlg = owner.GetValue(form)
-            Ticker.Stop()
-            CType(GetType(FileDialog).GetField("fileNameComboBox", F).GetValue(dlg), ComboBox).Text = Answer
-            CType(GetType(FileDialog).GetField("openSaveButton", F).GetValue(dlg), Button).PerformClick()
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Ticker.Dispose()
-    End Sub
-
-End Class

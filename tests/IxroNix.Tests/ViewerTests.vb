@@ -89,32 +89,3 @@ Public Class ViewerTests
     End Sub
 
 End Class
-
-''' <summary>Answers the open and save dialogs with the given file name and counts them.</summary>
-Public Class FileDialogAnswerer
-    Implements IDisposable
-
-    Private WithEvents Ticker As New System.Windows.Forms.Timer With {.Interval = 100}
-    Private ReadOnly FileName As String
-    Public Answered As Integer
-
-    Public Sub New(ByVal fileName As String)
-        Me.FileName = fileName
-        Ticker.Start()
-    End Sub
-
-    Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Visible OrElse Not f.Modal OrElse Not f.GetType().FullName.EndsWith("DialogForm") Then Continue For
-            f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
-            Answered += 1
-            CType(f.AcceptButton, Button).PerformClick()
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Ticker.Stop()
-        Ticker.Dispose()
-    End Sub
-
-End Class
