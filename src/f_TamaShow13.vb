@@ -83,6 +83,8 @@ Partial Public Class f_TamaShow13
         Next
 
         MyFilt = New Thread_Filter(Me)
+        ' Mono raises DropDownItemClicked for menu items only: a filter entry's own Click (after Mono closed the menu) stands for it.
+        AddHandler tsFilter.DropDown.ItemAdded, Sub(s, a) AddHandler a.Item.Click, Sub(i, x) tsFilter_DropDownItemClicked(tsFilter, New ToolStripItemClickedEventArgs(a.Item))
 
     End Sub
 
@@ -139,6 +141,8 @@ Partial Public Class f_TamaShow13
 #Region "lstDetail Sub & Function"
 
     Private Sub lstDetail_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles lstDetail.CellClick
+        ' Mono: a left grid disposes its focused editing control and no control keeps the focus.
+        If Not lstDetail.ContainsFocus Then lstDetail.Focus()
         Dim iCell, iRowIndex As Integer
 
         iRowIndex = e.RowIndex
@@ -412,7 +416,8 @@ Partial Public Class f_TamaShow13
             With lstServiceDescription
                 If .Rows.Count > 0 Then
                     iCell = lstServiceDescription.CurrentCell
-                    If iCell.IsInEditMode Then
+                    ' Mono ends the edit before Leave (Windows after): an editable cell (EditOnEnter) was being edited.
+                    If iCell.IsInEditMode Or Not iCell.ReadOnly Then
                         ' A cell still being edited is committed first so ValidationOnly sees the
                         ' typed text.
                         .EndEdit()

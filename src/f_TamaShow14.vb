@@ -24,6 +24,8 @@ Public Class f_TamaShow14
             colNo += 1
         Next col
         MyFilt = New Thread_Filter(Me)
+        ' Mono raises DropDownItemClicked for menu items only: a filter entry's own Click (after Mono closed the menu) stands for it.
+        AddHandler tsFilter.DropDown.ItemAdded, Sub(s, a) AddHandler a.Item.Click, Sub(i, x) tsFilter_DropDownItemClicked(tsFilter, New ToolStripItemClickedEventArgs(a.Item))
         ' Index 49 is SERVICE_DESCRIPTION, the only detail column sized by its header. It is reset
         ' by index after the headers get their numbers, so reordering the columns moves this to a
         ' different column.
@@ -74,6 +76,8 @@ Public Class f_TamaShow14
     End Sub
 
     Private Sub lstDetail_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles lstDetail.CellClick
+        ' Mono: a left grid disposes its focused editing control and no control keeps the focus.
+        If Not lstDetail.ContainsFocus Then lstDetail.Focus()
         Dim i As Integer = e.ColumnIndex
         Dim j As Integer = e.RowIndex
         SelectOrMark(lstDetail, j, i, tslStatus)
@@ -253,7 +257,8 @@ Public Class f_TamaShow14
             With Me.lstServiceDescription
                 If .Rows.Count > 0 Then
                     tmp = lstServiceDescription.CurrentCell
-                    If tmp.IsInEditMode Then
+                    ' Mono ends the edit before Leave (Windows after): an editable cell (EditOnEnter) was being edited.
+                    If tmp.IsInEditMode Or Not tmp.ReadOnly Then
                         ' The edit is committed first so that the typed value, not the old one, is
                         ' validated and passed to CheckLine.
                         .EndEdit()
