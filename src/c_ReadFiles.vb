@@ -151,7 +151,7 @@ Public Class c_ReadFiles
       MySReader = New StringReader(MyFileAsString)
       LineCount = 0
       TAMARAFullName = Filename
-      SplitString = Split(TAMARAFullName, "\")
+      SplitString = Split(TAMARAFullName, MySep)
       TAMARAFileName = SplitString(SplitString.Length - 1)
       ' The read folder is remembered only for files outside the temp directory. It keeps the
       ' trailing separator, for example "C:\data\x.txt" gives "C:\data\".

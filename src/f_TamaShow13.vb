@@ -113,6 +113,8 @@ Partial Public Class f_TamaShow13
     End Sub
 
     Private Sub f_TamaShow13_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+        ' Mono raises Deactivate after the next window's Activated, when tsSelection is no longer merged.
+        If ToolStripManager.FindToolStrip("tsMain").Items("tsbtnColor") Is Nothing Then Exit Sub
         ' Reads back whatever was changed in the shared selection while this window was active.
         If ColorSelection <> SelectedColor Then
             SelectedColor = ColorSelection

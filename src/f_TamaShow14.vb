@@ -55,6 +55,8 @@ Public Class f_TamaShow14
     ''' the next activation.
     ''' </summary>
     Private Sub f_TamaShow14_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+        ' Mono raises Deactivate after the next window's Activated, when tsSelection is no longer merged.
+        If ToolStripManager.FindToolStrip("tsMain").Items("tsbtnColor") Is Nothing Then Exit Sub
         If ColorSelection <> SelectedColor Then
             SelectedColor = ColorSelection
         End If
