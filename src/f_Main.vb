@@ -1283,7 +1283,9 @@ Nauvadis:
     ''' <summary>
     ''' Each command-line argument that names an existing file is read; other arguments are ignored.
     ''' </summary>
-    Private Sub f_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    ' Mono shows the MDI children (the file list) only after Load, which then comes in front of
+    ' the record windows read here; Shown comes after them.
+    Private Sub f_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
         If My.Application.CommandLineArgs.Count > 0 Then
 

@@ -749,7 +749,7 @@ Partial Class f_TamaShow14
         Me.lstError.RowHeadersDefaultCellStyle = DataGridViewCellStyle10
         Me.lstError.RowHeadersVisible = False
         Me.lstError.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.lstError.RowTemplate.Height = 16
+        Me.lstError.RowTemplate.Height = 18
         Me.lstError.RowTemplate.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.lstError.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         '
