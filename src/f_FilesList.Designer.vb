@@ -102,6 +102,7 @@ Partial Class f_FilesList
         DataGridViewCellStyle7.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle7.WrapMode = System.Windows.Forms.DataGridViewTriState.True
         Me.dgvLogicalFiles.RowsDefaultCellStyle = DataGridViewCellStyle7
+        ' Mono draws no cell text in rows of 16 pixels with its fonts.
         Me.dgvLogicalFiles.RowTemplate.Height = 18
         Me.dgvLogicalFiles.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         '

@@ -749,6 +749,7 @@ Partial Class f_TamaShow14
         Me.lstError.RowHeadersDefaultCellStyle = DataGridViewCellStyle10
         Me.lstError.RowHeadersVisible = False
         Me.lstError.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
+        ' Mono draws no cell text in rows of 16 pixels with its fonts.
         Me.lstError.RowTemplate.Height = 18
         Me.lstError.RowTemplate.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.lstError.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
