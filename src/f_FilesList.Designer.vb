@@ -102,7 +102,8 @@ Partial Class f_FilesList
         DataGridViewCellStyle7.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle7.WrapMode = System.Windows.Forms.DataGridViewTriState.True
         Me.dgvLogicalFiles.RowsDefaultCellStyle = DataGridViewCellStyle7
-        Me.dgvLogicalFiles.RowTemplate.Height = 16
+        ' Mono draws no cell text in rows of 16 pixels with its fonts.
+        Me.dgvLogicalFiles.RowTemplate.Height = 18
         Me.dgvLogicalFiles.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         '
         'InternalNumber
