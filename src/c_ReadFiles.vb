@@ -218,6 +218,8 @@ Public Class c_ReadFiles
                   If WriteOneLine(ListError, CError, listErrorString) = False Then Exit Function
                   intErrorString += 1
                 Next
+                ' Held comments belong to this logical file only; the end of the file writes them again otherwise.
+                collErrorString.Clear() : collLineLength.Clear()
               End If
               'Se si trova una riga header, il finish design per il tamform lo devo fare prima
               'Ho esaurito le righe che mi interessano per il Tamform precedente (table header-detail-trailer)
@@ -393,9 +395,8 @@ Public Class c_ReadFiles
           NewTAMARAForm = New f_TamaShow13
       End Select
       NewTAMARAForm.MdiParent = MainForm
-      ' FormsCounter still holds the count from the previous add, so the number in the title
-      ' matches the form's index in TAMForms.
-      NewTAMARAForm.Text = Merchant & " / " & Format(FormsCounter, "000") & " / " & NewTAMARAForm.Text
+      ' The number in the title is the form's index in TAMForms (the count before it is added).
+      NewTAMARAForm.Text = Merchant & " / " & Format(MainForm.TAMForms.Count, "000") & " / " & NewTAMARAForm.Text
       'Aggiungo la form appena aggiunta all'elenco delle window presenti nel mdi.
       Dim NewItem As ToolStripItem = MyFunctions.WindowsList.DropDownItems.Add(NewTAMARAForm.Text)
       ' The menu item is named after the window title so that it can be found later by that title.
