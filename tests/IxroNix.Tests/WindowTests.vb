@@ -1,0 +1,122 @@
+''' <summary>J4–J6: show and arrange the record windows, remove logical files, search and go to row.</summary>
+Public Class WindowTests
+
+    Private Shared Function StartWithTwo(ByVal boxes As DialogAnswerer) As f_Main
+        Dim main = Ui.StartMain(Ui.TempFile("two14.txt", ReadTests.TwoLogical14()))
+        Ui.Pump(500)
+        Return main
+    End Function
+
+    Private Shared Sub SelectOnly(ByVal main As f_Main, ByVal row As Integer)
+        main.ListForm.dgvLogicalFiles.ClearSelection()
+        main.ListForm.dgvLogicalFiles.Rows(row).Selected = True
+    End Sub
+
+    <Fact>
+    Public Sub J4_ListRowsOpenWindowsThatAreSwitchedHiddenAndTiled()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim main = StartWithTwo(boxes)
+                       Dim second = main.TAMForms(1)
+                       Assert.False(second.Visible)
+                       main.ListForm.Activate()
+                       SelectOnly(main, 1)
+                       main.ListForm.tsbtnOpenFile.PerformClick()
+                       Ui.Pump()
+                       Assert.True(second.Visible)
+                       Assert.Same(second, main.ActiveMdiChild)
+                       ' the window menu lists it under its title; F3 and the list button bring the list back
+                       Assert.True(main.tsbtnWindows.DropDownItems(second.Text).Available)
+                       main.tsbtnShowList.PerformClick()
+                       Ui.Pump()
+                       Assert.Same(main.ListForm, main.ActiveMdiChild)
+                       main.tsbtnWindows.DropDownItems(second.Text).PerformClick()
+                       Ui.Pump()
+                       Assert.Same(second, main.ActiveMdiChild)
+                       ' F4 hides the active record window and its menu entry
+                       GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main, {New KeyEventArgs(Keys.F4)})
+                       Ui.Pump()
+                       Assert.False(second.Visible)
+                       Assert.False(main.tsbtnWindows.DropDownItems(second.Text).Available)
+                       ' tiling lays the visible record windows side by side
+                       main.TAMForms(0).WindowState = FormWindowState.Normal
+                       SelectOnly(main, 1)
+                       MyFunctions.ShowForms(main.ListForm)
+                       main.tsbtnTile.DropDownItems("tsbtnVertical").PerformClick()
+                       Ui.Pump()
+                       Assert.NotEqual(main.TAMForms(0).Left, second.Left)
+                       Assert.Equal(main.TAMForms(0).Top, second.Top)
+                       Assert.Empty(boxes.Seen)
+                       ReadTests.Finish(main)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J5_DeleteRemovesTheSelectedLogicalFileAndHidesItsWindow()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim main = StartWithTwo(boxes)
+                       Dim first = main.TAMForms(0)
+                       main.ListForm.Activate()
+                       SelectOnly(main, 0)
+                       main.tsbtnDelete.PerformClick()
+                       Ui.Pump()
+                       Assert.Equal(1, main.ListForm.dgvLogicalFiles.Rows.Count)
+                       Assert.Equal("PARTNER0002", Trim(main.ListForm.dgvLogicalFiles.Rows(0).Cells(2).Value))
+                       Assert.False(first.Visible)
+                       Assert.Empty(boxes.Seen)
+                       ReadTests.Finish(main)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J6_SearchMarksRowsCellsAndListRowsThenClearsThem()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim main = StartWithTwo(boxes)
+                       main.ListForm.Activate()
+                       main.tstxtSearch.Text = "5500000000000004"
+                       main.tsbtnSearch.PerformClick()
+                       Ui.Pump()
+                       Dim detail = ReadTests.Detail(main.TAMForms(0))
+                       Dim list = main.ListForm.dgvLogicalFiles
+                       Assert.Equal(Color.Chartreuse, detail.Rows(1).Cells(0).Style.BackColor)
+                       Assert.Equal(Color.LightCoral, detail.Rows(1).Cells(3).Style.BackColor)
+                       Assert.Equal(Color.Empty, detail.Rows(0).Cells(0).Style.BackColor)
+                       Assert.Equal({Color.Chartreuse, Color.Empty}, {list.Rows(0).Cells(0).Style.BackColor, list.Rows(1).Cells(0).Style.BackColor})
+                       Assert.StartsWith("1", main.ListForm.tslStatus.Text)
+                       main.tsbtnClearSelection.PerformClick()
+                       Ui.Pump()
+                       Assert.Equal({Color.Empty, Color.Empty, Color.Empty},
+                                    {detail.Rows(1).Cells(0).Style.BackColor, detail.Rows(1).Cells(3).Style.BackColor, list.Rows(0).Cells(0).Style.BackColor})
+                       Assert.Empty(boxes.Seen)
+                       ReadTests.Finish(main)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J6_GoToRowSelectsTheRowOrSaysNotNumericOrNotFound()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim main = StartWithTwo(boxes)
+                       Dim detail = ReadTests.Detail(main.TAMForms(0))
+                       main.TAMForms(0).Activate()
+                       Ui.Pump()
+                       For Each rowText In {"abc", "99", "4"}
+                           main.tstxtSearch.Text = rowText
+                           main.tsbtnGoToRow.PerformClick()
+                           Ui.Pump()
+                       Next
+                       Assert.True(detail.Rows(2).Selected)
+                       Assert.Equal(2, boxes.Seen.Count)
+                       Assert.Contains(Global.IxroNix.My.Resources.MsgNotNumeric, boxes.Seen(0))
+                       Assert.Contains(Global.IxroNix.My.Resources.MsgNotFound, boxes.Seen(1))
+                       ReadTests.Finish(main)
+                   End Using
+               End Sub)
+    End Sub
+
+End Class
