@@ -401,7 +401,8 @@ Public Class f_Main
         Cursor = Cursors.WaitCursor
 
         Try
-            MyFunctions.SearchForString(tstxtSearch.ToString, ListForm)
+            ' Mono's ToString does not give the typed text of a ToolStripTextBox; Text does.
+            MyFunctions.SearchForString(tstxtSearch.Text, ListForm)
         Catch ex As Exception
             Call MyFunctions.ErrMsg(ex.Message, "Search_Click")
         End Try
@@ -417,7 +418,8 @@ Public Class f_Main
         Try
 
             If ActiveMdiChild.Name <> "f_FilesList" Then
-                MyFunctions.GoToRow(MyFunctions.RealDataGrid(ActiveMdiChild, "lstDetail"), tstxtSearch.ToString)
+                ' Text, not ToString (Mono, as in tsbtnSearch_Click).
+                MyFunctions.GoToRow(MyFunctions.RealDataGrid(ActiveMdiChild, "lstDetail"), tstxtSearch.Text)
             End If
 
         Catch ex As Exception

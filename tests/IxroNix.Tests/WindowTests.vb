@@ -77,7 +77,7 @@ Public Class WindowTests
                    Using boxes As New DialogAnswerer
                        Dim main = StartWithTwo(boxes)
                        main.ListForm.Activate()
-                       main.tstxtSearch.Text = "5500000000000004"
+                       main.tstxtSearch.TextBox.Text = "5500000000000004"
                        main.tsbtnSearch.PerformClick()
                        Ui.Pump()
                        Dim detail = ReadTests.Detail(main.TAMForms(0))
@@ -106,7 +106,7 @@ Public Class WindowTests
                        main.TAMForms(0).Activate()
                        Ui.Pump()
                        For Each rowText In {"abc", "99", "4"}
-                           main.tstxtSearch.Text = rowText
+                           main.tstxtSearch.TextBox.Text = rowText
                            main.tsbtnGoToRow.PerformClick()
                            Ui.Pump()
                        Next
