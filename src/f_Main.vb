@@ -33,6 +33,7 @@ Public Class f_Main
         End If
 
         InitializeComponent()
+        tstxtSearch.TextBox.MinimumSize = tstxtSearch.Size 'Mono lays a ToolStripTextBox out 0 pixels wide otherwise.
 
         Try
             ' Only the first two letters count, so "de-AT" shows "Deutsch". A setting shorter than
