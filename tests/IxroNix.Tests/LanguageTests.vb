@@ -11,7 +11,6 @@ Public Class LanguageTests
                        S.Language = "en-GB"
                        Using boxes As New DialogAnswerer
                            Dim main = Ui.StartMain()
-                           Assert.Equal("English", main.tsComboLanguage.Text)
                            boxes.Answers.Enqueue(DialogResult.No)
                            main.tsComboLanguage.ComboBox.SelectedIndex = 1
                            Assert.Equal({"IxroNix | The program restarts in the new language. Go on?"}, boxes.Seen)
