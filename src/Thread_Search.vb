@@ -165,7 +165,7 @@ Public Class Thread_Search
 
 	Public Sub SearchFiles()
 		' Get the files.
-		_AllFiles = My.Computer.FileSystem.FindInFiles(_MyPath, _MyString, True, FileIO.SearchOption.SearchAllSubDirectories)
+		_AllFiles = My.Computer.FileSystem.FindInFiles(_MyPath, _MySearchString, True, FileIO.SearchOption.SearchAllSubDirectories)
 		Application.DoEvents()
 		_IsCompleted = True
 
