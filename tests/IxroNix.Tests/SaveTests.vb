@@ -1,0 +1,127 @@
+''' <summary>Record files of versions 1.3 and 1.4 made for the tests, fields at their offsets.</summary>
+Friend Module RecordData
+
+    ''' <summary>A line of the given length, blank but for the texts put at the given offsets.</summary>
+    Public Function Put(ByVal length As Integer, ParamArray ByVal parts() As Object) As String
+        Dim line() As Char = New String(" "c, length).ToCharArray()
+        For i As Integer = 0 To parts.Length - 1 Step 2
+            Dim text As String = CStr(parts(i + 1))
+            text.CopyTo(0, line, CInt(parts(i)), text.Length)
+        Next
+        Return New String(line)
+    End Function
+
+    Public Function Detail14(ByVal type As String, ByVal card As String, ByVal name As String, ByVal sign As String,
+                             ByVal amount As Integer, Optional ByVal sd As String = "") As String
+        Return Put(850, 0, "D" & type & card.PadRight(19) & "1225", 56, "20240110" & name.PadRight(30),
+                   126, "EUR" & sign & amount.ToString("000000000000000"), 579, sd)
+    End Function
+
+    ''' <summary>A 1.4 file (850 characters a line) of the file type given.</summary>
+    Public Function File14(ByVal type As String, ByVal pid As String, ParamArray ByVal details() As String) As String
+        Dim header As String = Put(850, 0, "H" & type & pid & "20240115V01.400001DE 0001001CC")
+        Return header & vbCrLf & String.Join(vbCrLf, details) & vbCrLf & "T" & type & (details.Length + 2).ToString("00000") & vbCrLf
+    End Function
+
+    Public Function Detail13(ByVal type As String, ByVal card As String, ByVal name As String, ByVal sign As String,
+                             ByVal amount As Integer) As String
+        Return Put(600, 0, "D" & type & card.PadRight(19) & "1225" & "125" & "0123456789" & "20240110" & name.PadRight(30) &
+                   sign & amount.ToString("000000000000000"))
+    End Function
+
+    ''' <summary>A 1.3 file (600 characters a line) of the file type given.</summary>
+    Public Function File13(ByVal type As String, ByVal pid As String, ParamArray ByVal details() As String) As String
+        Dim header As String = Put(600, 0, "H" & pid & "20240115" & type & "V01.30DE 0001001CC")
+        Return header & vbCrLf & String.Join(vbCrLf, details) & vbCrLf & "T" & (details.Length + 2).ToString("00000") & vbCrLf
+    End Function
+
+    ''' <summary>Brings a record window to the front as a click on it does.</summary>
+    Public Sub Activate(ByVal frm As Form)
+        frm.Activate()
+        Ui.Pump()
+    End Sub
+
+    Public Function Grid(ByVal frm As Form, ByVal name As String) As DataGridView
+        Return MyFunctions.RealDataGrid(frm, name)
+    End Function
+
+    ''' <summary>The cell values of a grid's rows, column 0 (the row number) left out.</summary>
+    Public Function Rows(ByVal dgv As DataGridView) As List(Of String)
+        Return dgv.Rows.Cast(Of DataGridViewRow).Select(
+            Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Skip(1).Select(Function(c) CStr(c.Value)))).ToList()
+    End Function
+
+End Module
+
+''' <summary>
+''' Answers the file and folder dialogs (under Mono a form of their own): types the queued path, if
+''' any, into the file name box and presses Save/Open/OK once.
+''' </summary>
+Friend Class FileDialogAnswerer
+    Implements IDisposable
+
+    Private WithEvents Ticker As New System.Windows.Forms.Timer With {.Interval = 60}
+    Private ReadOnly Done As New HashSet(Of Form)
+    Public ReadOnly Paths As New Queue(Of String)
+    Public ReadOnly Seen As New List(Of String)
+
+    Public Sub New()
+        Ticker.Start()
+    End Sub
+
+    Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Visible OrElse Not f.Modal OrElse f.GetType().Name <> "DialogForm" OrElse Not Done.Add(f) Then Continue For
+            Seen.Add(f.Text)
+            Dim all = DialogAnswerer.AllControls(f)
+            Dim name = all.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+            If name IsNot Nothing AndAlso Paths.Count > 0 Then name.Text = Paths.Dequeue()
+            all.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open" OrElse b.Text = "OK").PerformClick()
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ticker.Stop()
+        Ticker.Dispose()
+    End Sub
+
+End Class
+
+''' <summary>J13: the record window saved as record file, CSV and Excel sheet.</summary>
+Public Class SaveTests
+
+    Private Shared Function Folder() As String
+        Dim dir As String = IO.Path.GetDirectoryName(Ui.TempFile("x", ""))
+        My.Settings.PathWrite = dir & IO.Path.DirectorySeparatorChar
+        Return dir
+    End Function
+
+    <Fact>
+    Public Sub SaveAsRecordFileWritesFileNamedByTypeThatReadsBackTheSame()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
+                       Dim src = Ui.TempFile("in.txt", File14("M", "123456789012", Detail14("A", "4111111111111111", "SMITH", "+", 1234),
+                                                             Detail14("A", "4222222222222222", "MILLER", "-", 99)))
+                       Dim main = Ui.StartMain(src)
+                       Dim tam = main.TAMForms(0)
+                       Activate(tam)
+                       Dim dir = Folder()
+                       main.tsmTamara.PerformClick()
+                       Ui.Pump()
+                       Dim saved = IO.Directory.GetFiles(dir, "MA_RECORD.*").Single()
+                       Assert.Contains(boxes.Seen, Function(s) s.Contains("was written"))
+                       Dim lines = IO.File.ReadAllLines(saved)
+                       Assert.Equal(4, lines.Length)
+                       Assert.Equal("TM00004", lines(3))
+                       Assert.True(New c_ReadFiles().ReadFile_Step_2(saved, True))
+                       Dim back = main.TAMForms(1)
+                       Assert.Equal(Rows(Grid(tam, "lstDetail")), Rows(Grid(back, "lstDetail")))
+                       Assert.Equal(Rows(Grid(tam, "lstHeader")), Rows(Grid(back, "lstHeader")))
+                       Assert.Equal(Rows(Grid(tam, "lstTrailer")), Rows(Grid(back, "lstTrailer")))
+                       main.Close()
+                       Ui.Pump()
+                   End Using
+               End Sub)
+    End Sub
+
+End Class
