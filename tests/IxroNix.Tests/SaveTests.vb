@@ -91,7 +91,7 @@ End Class
 Public Class SaveTests
 
     Private Shared Function Folder() As String
-        Dim dir As String = IO.Path.GetDirectoryName(Ui.TempFile("x", ""))
+        Dim dir As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ixronix-out-" & Guid.NewGuid().ToString("N"))).FullName
         My.Settings.PathWrite = dir & IO.Path.DirectorySeparatorChar
         Return dir
     End Function
@@ -123,5 +123,133 @@ Public Class SaveTests
                    End Using
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub SavedRecordFile13HasShortTrailerAndReadsBackTheSame()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
+                       Dim main = Ui.StartMain(Ui.TempFile("b13.txt", File13("B", "123456789012", Detail13("A", "4111111111111111", "SMITH", "+", 500),
+                                                                               Detail13("A", "4222222222222222", "MILLER", "-", 7))))
+                       Dim tam = main.TAMForms(0)
+                       Activate(tam)
+                       Dim dir = Folder()
+                       main.tsmTamara.PerformClick()
+                       Ui.Pump()
+                       Dim saved = IO.Directory.GetFiles(dir, "BSP_RECORD.*").Single()
+                       Dim lines = IO.File.ReadAllLines(saved)
+                       Assert.Equal({600, 600, 6}, lines.Skip(1).Select(Function(l) l.Length).ToArray())
+                       Assert.Equal("T00004", lines(3))
+                       Assert.True(New c_ReadFiles().ReadFile_Step_2(saved, True))
+                       Dim back = main.TAMForms(1)
+                       Assert.Equal(Rows(Grid(tam, "lstDetail")), Rows(Grid(back, "lstDetail")))
+                       Assert.Equal(Rows(Grid(tam, "lstHeader")), Rows(Grid(back, "lstHeader")))
+                       Assert.Equal(Rows(Grid(tam, "lstTrailer")), Rows(Grid(back, "lstTrailer")))
+                       main.Close()
+                       Ui.Pump()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Theory>
+    <InlineData(","c)>
+    <InlineData(";"c)>
+    Public Sub CsvHoldsHeaderBlankLineCaptionsAndRowsWithTheSeparator(ByVal sep As Char)
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
+                       Dim main = Ui.StartMain(Ui.TempFile("a.txt", File14("M", "123456789012", Detail14("A", "4111111111111111", "SMITH", "+", 1),
+                                                                             Detail14("A", "4222222222222222", "MILLER", "-", 2))))
+                       Dim tam = main.TAMForms(0)
+                       Activate(tam)
+                       Dim dir = Folder()
+                       If sep = ","c Then main.tsmCSV1.PerformClick() Else main.tsmCSV2.PerformClick()
+                       Ui.Pump()
+                       Dim lines = IO.File.ReadAllLines(IO.Directory.GetFiles(dir, "*.csv").Single())
+                       Dim header = Grid(tam, "lstHeader"), detail = Grid(tam, "lstDetail")
+                       Assert.Equal(6, lines.Length)
+                       Assert.Equal(String.Join(sep, header.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText)), lines(0))
+                       Assert.Equal(header.ColumnCount, lines(1).Split(sep).Length)
+                       Assert.Equal("123456789012", lines(1).Split(sep)(3))
+                       Assert.Equal("", lines(2))
+                       Assert.Equal(detail.ColumnCount, lines(3).Split(sep).Length)
+                       Assert.Equal("MILLER", lines(5).Split(sep)(8).Trim())
+                       main.Close()
+                       Ui.Pump()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExcelSheetHoldsVisibleRowsAndTheMarkedCellsStyles()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
+                       Dim main = Ui.StartMain(Ui.TempFile("a.txt", File14("M", "123456789012", Detail14("A", "4111111111111111", "SMITH", "+", 1),
+                                                                             Detail14("A", "4222222222222222", "MILLER", "-", 2),
+                                                                             Detail14("A", "4333333333333333", "HIDDEN", "-", 3))))
+                       Dim tam = main.TAMForms(0)
+                       Activate(tam)
+                       Dim detail = Grid(tam, "lstDetail")
+                       detail.Rows(0).Cells(8).Style.BackColor = Color.Orange
+                       detail.Rows(1).Cells(0).Style.BackColor = Color.PowderBlue
+                       detail.Rows(1).Cells(3).Style.BackColor = Color.Coral
+                       detail.Rows(2).Visible = False
+                       Dim dir = Folder()
+                       main.tsbtnSaveAsExcel.PerformClick()
+                       Ui.Pump()
+                       Dim doc As New Xml.XmlDocument
+                       doc.Load(IO.Directory.GetFiles(dir, "ExcelFile*").Single())
+                       Dim ns As New Xml.XmlNamespaceManager(doc.NameTable)
+                       ns.AddNamespace("ss", "urn:schemas-microsoft-com:office:spreadsheet")
+                       Dim sheetRows = doc.SelectNodes("//ss:Row", ns)
+                       Assert.Equal(6, sheetRows.Count)
+                       Dim style = Function(r As Integer, c As Integer) sheetRows(r).SelectNodes("ss:Cell", ns)(c).Attributes("ss:StyleID").Value
+                       Dim data = Function(r As Integer, c As Integer) sheetRows(r).SelectNodes("ss:Cell", ns)(c).InnerText.Trim()
+                       Assert.Equal("PARTNER_ID", data(0, 3))
+                       Assert.Equal("123456789012", data(1, 3))
+                       Assert.Equal("TRAVELLER_NAME", data(3, 8))
+                       Assert.Equal({"SMITH", "Orange"}, {data(4, 8), style(4, 8)})
+                       Assert.Equal({"PowderBlue", "Coral", "Default"}, {style(5, 0), style(5, 3), style(5, 8)})
+                       main.Close()
+                       Ui.Pump()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CheckHeaderStopsOnCountryXXAndEmptyPartnerIdAndCutsTheAnsweredId()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
+                       Dim main = Ui.StartMain(Ui.TempFile("a.txt", File14("E", "000000000000", Detail14("A", "4111111111111111", "SMITH", "+", 1))))
+                       Dim tam = main.TAMForms(0)
+                       Activate(tam)
+                       Dim head = Grid(tam, "lstHeader").Rows(0)
+                       Dim dir = Folder()
+                       head.Cells("COUNTRY_CODE").Value = "XX "
+                       main.tsmTamara.PerformClick()
+                       Ui.Pump()
+                       Assert.Contains(boxes.Seen, Function(s) s.Contains("Country ID missing"))
+                       head.Cells("COUNTRY_CODE").Value = "DE "
+                       boxes.Inputs.Enqueue("")
+                       main.tsmTamara.PerformClick()
+                       Ui.Pump()
+                       Assert.Empty(IO.Directory.GetFiles(dir))
+                       Assert.Empty(dialogs.Seen)
+                       boxes.Inputs.Enqueue("12")
+                       boxes.Inputs.Enqueue("98765432101299")
+                       main.tsmTamara.PerformClick()
+                       Ui.Pump()
+                       Assert.Equal(3, boxes.Seen.Where(Function(s) s.StartsWith("Partner-ID")).Count())
+                       Assert.StartsWith("HE987654321012", IO.File.ReadAllLines(IO.Directory.GetFiles(dir, "EN_RECORD.*").Single())(0))
+                       head.Cells("PARTNER_ID").Value = "PARTNERABCDE"
+                       Folder()
+                       main.tsmTamara.PerformClick()
+                       Ui.Pump()
+                       Assert.Equal(3, boxes.Seen.Where(Function(s) s.StartsWith("Partner-ID")).Count())
+                       Assert.Equal(2, dialogs.Seen.Count)
+                       main.Close()
+                       Ui.Pump()
+                   End Using
+               End Sub)
+    End Sub
+
 
 End Class
