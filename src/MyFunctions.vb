@@ -1608,8 +1608,9 @@ Module MyFunctions
 
                     'MAX INPUT IS ALREADY DONE, SO WE HAVE ONLY TO CHANGE THE VALUE TO UPPER
                     '------------------------------------------------------------------------
+                    ' Mono: the cell keeps the default MaxInputLength (32767), so the given length is used.
                     CellValue = Convert2MaxLength(TextCell.Value.ToString.ToUpper _
-                     , TextCell.MaxInputLength, AlfaNum)
+                     , MaxLength, AlfaNum)
                     TextCell.Value = CellValue
 
                     Return True
@@ -1631,7 +1632,7 @@ Module MyFunctions
                         'MAKEING CORRECT CASE
                         '---------------------
                         TextCell.Value = Convert2MaxLength(TextCell.Value.ToString.ToUpper _
-                         , TextCell.MaxInputLength, AlfaNum)
+                         , MaxLength, AlfaNum)
                         Return True
                     End If
 

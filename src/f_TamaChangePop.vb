@@ -98,7 +98,8 @@ Public Class f_TamaChangePop
             ''Caught the current cell and if it isn't valid, simply exit
             MyCell = dgvValue.Rows(0).Cells(lstFieldNames.SelectedIndex)
 
-            If ValidationOnly(MyCell, AlfaNum, MyCell.MaxInputLength) = False Then
+            ' Mono: the cell keeps the default MaxInputLength (32767), not its column's.
+            If ValidationOnly(MyCell, AlfaNum, DirectCast(dgvValue.Columns(lstFieldNames.SelectedIndex), DataGridViewTextBoxColumn).MaxInputLength) = False Then
                 MyCell.Selected = False
                 ' Skips the success message but still restores the cursor and re-enables the form
                 ' at FineOK.

@@ -41,6 +41,15 @@ Friend Module RecordData
         Ui.Pump()
     End Sub
 
+    ''' <summary>Closes the program's windows, so that none of them is left active for the next test.</summary>
+    Public Sub Finish(ByVal main As f_Main)
+        For Each f As Form In main.TAMForms
+            f.Dispose()
+        Next
+        main.Close()
+        Ui.Pump()
+    End Sub
+
     Public Function Grid(ByVal frm As Form, ByVal name As String) As DataGridView
         Return MyFunctions.RealDataGrid(frm, name)
     End Function
@@ -118,8 +127,7 @@ Public Class SaveTests
                        Assert.Equal(Rows(Grid(tam, "lstDetail")), Rows(Grid(back, "lstDetail")))
                        Assert.Equal(Rows(Grid(tam, "lstHeader")), Rows(Grid(back, "lstHeader")))
                        Assert.Equal(Rows(Grid(tam, "lstTrailer")), Rows(Grid(back, "lstTrailer")))
-                       main.Close()
-                       Ui.Pump()
+                       Finish(main)
                    End Using
                End Sub)
     End Sub
@@ -144,8 +152,7 @@ Public Class SaveTests
                        Assert.Equal(Rows(Grid(tam, "lstDetail")), Rows(Grid(back, "lstDetail")))
                        Assert.Equal(Rows(Grid(tam, "lstHeader")), Rows(Grid(back, "lstHeader")))
                        Assert.Equal(Rows(Grid(tam, "lstTrailer")), Rows(Grid(back, "lstTrailer")))
-                       main.Close()
-                       Ui.Pump()
+                       Finish(main)
                    End Using
                End Sub)
     End Sub
@@ -172,8 +179,7 @@ Public Class SaveTests
                        Assert.Equal("", lines(2))
                        Assert.Equal(detail.ColumnCount, lines(3).Split(sep).Length)
                        Assert.Equal("MILLER", lines(5).Split(sep)(8).Trim())
-                       main.Close()
-                       Ui.Pump()
+                       Finish(main)
                    End Using
                End Sub)
     End Sub
@@ -208,8 +214,7 @@ Public Class SaveTests
                        Assert.Equal("TRAVELLER_NAME", data(3, 8))
                        Assert.Equal({"SMITH", "Orange"}, {data(4, 8), style(4, 8)})
                        Assert.Equal({"PowderBlue", "Coral", "Default"}, {style(5, 0), style(5, 3), style(5, 8)})
-                       main.Close()
-                       Ui.Pump()
+                       Finish(main)
                    End Using
                End Sub)
     End Sub
@@ -245,8 +250,7 @@ Public Class SaveTests
                        Ui.Pump()
                        Assert.Equal(3, boxes.Seen.Where(Function(s) s.StartsWith("Partner-ID")).Count())
                        Assert.Equal(2, dialogs.Seen.Count)
-                       main.Close()
-                       Ui.Pump()
+                       Finish(main)
                    End Using
                End Sub)
     End Sub
