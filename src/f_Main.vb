@@ -664,7 +664,7 @@ Public Class f_Main
                                                 ' drops thousands commas, e.g. "number of records:
                                                 ' 1,234" gives 1234. Non-numeric text makes CInt
                                                 ' throw, which ends in the general error message.
-                                                MyHeadLen = MyLine.IndexOf(MySearch) + MySearch.Length + 1
+                                                MyHeadLen = MyLine.ToLower.IndexOf(MySearch) + MySearch.Length + 1
                                                 Dim MyLines As Integer = CInt(MyLine.Substring(MyHeadLen).Trim.Replace(",", ""))
                                                 Dim MyFileFooterLines As Integer
 
