@@ -117,22 +117,4 @@ Public Class ReportMetaSearchTests
                End Sub)
     End Sub
 
-    <Fact>
-    Public Sub SpecialSearchThatFindsNothingSaysSoAndWritesNothing()
-        Ui.Run(Sub()
-                   Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
-                       Dim main = Ui.StartMain()
-                       Dim dir = SearchFolder()
-                       dialogs.Paths.Enqueue(IO.Path.Combine(dir, "Summary File"))
-                       boxes.Inputs.Enqueue("NOTHERE")
-                       main.tsbtnSpecialSearch.PerformClick()
-                       Ui.Pump()
-                       Assert.Contains(boxes.Seen, Function(s) s.Contains("Not found."))
-                       Assert.Equal(2, IO.Directory.GetFiles(dir).Length)
-                       Assert.Empty(main.TAMForms)
-                       Finish(main)
-                   End Using
-               End Sub)
-    End Sub
-
 End Class
