@@ -1490,8 +1490,9 @@ Module MyFunctions
                 Dim HeaderCell As DataGridViewCell
                 For Each HeaderCell In MyRow.Cells
                     If IsNothing(HeaderCell.Value) Then HeaderCell.Value = " "
+                    ' Mono: a cell keeps the default MaxInputLength (32767), not its column's.
                     HeaderCell.Value = HeaderCell.Value.ToString. _
-                     PadRight(CType(HeaderCell, DataGridViewTextBoxCell).MaxInputLength)
+                     PadRight(CType(MyHeader.Columns(HeaderCell.ColumnIndex), DataGridViewTextBoxColumn).MaxInputLength)
                 Next
             Next
 
@@ -1611,8 +1612,9 @@ Module MyFunctions
 
                     'MAX INPUT IS ALREADY DONE, SO WE HAVE ONLY TO CHANGE THE VALUE TO UPPER
                     '------------------------------------------------------------------------
+                    ' Mono: the cell keeps the default MaxInputLength (32767), so the given length is used.
                     CellValue = Convert2MaxLength(TextCell.Value.ToString.ToUpper _
-                     , TextCell.MaxInputLength, AlfaNum)
+                     , MaxLength, AlfaNum)
                     TextCell.Value = CellValue
 
                     Return True
@@ -1634,7 +1636,7 @@ Module MyFunctions
                         'MAKEING CORRECT CASE
                         '---------------------
                         TextCell.Value = Convert2MaxLength(TextCell.Value.ToString.ToUpper _
-                         , TextCell.MaxInputLength, AlfaNum)
+                         , MaxLength, AlfaNum)
                         Return True
                     End If
 
