@@ -1490,9 +1490,8 @@ Module MyFunctions
                 Dim HeaderCell As DataGridViewCell
                 For Each HeaderCell In MyRow.Cells
                     If IsNothing(HeaderCell.Value) Then HeaderCell.Value = " "
-                    ' Mono: a cell keeps the default MaxInputLength (32767), not its column's.
                     HeaderCell.Value = HeaderCell.Value.ToString. _
-                     PadRight(CType(MyHeader.Columns(HeaderCell.ColumnIndex), DataGridViewTextBoxColumn).MaxInputLength)
+                     PadRight(CType(HeaderCell, DataGridViewTextBoxCell).MaxInputLength)
                 Next
             Next
 

@@ -62,40 +62,6 @@ Friend Module RecordData
 
 End Module
 
-''' <summary>
-''' Answers the file and folder dialogs (under Mono a form of their own): types the queued path, if
-''' any, into the file name box and presses Save/Open/OK once.
-''' </summary>
-Friend Class FileDialogAnswerer
-    Implements IDisposable
-
-    Private WithEvents Ticker As New System.Windows.Forms.Timer With {.Interval = 60}
-    Private ReadOnly Done As New HashSet(Of Form)
-    Public ReadOnly Paths As New Queue(Of String)
-    Public ReadOnly Seen As New List(Of String)
-
-    Public Sub New()
-        Ticker.Start()
-    End Sub
-
-    Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Visible OrElse Not f.Modal OrElse f.GetType().Name <> "DialogForm" OrElse Not Done.Add(f) Then Continue For
-            Seen.Add(f.Text)
-            Dim all = DialogAnswerer.AllControls(f)
-            Dim name = all.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
-            If name IsNot Nothing AndAlso Paths.Count > 0 Then name.Text = Paths.Dequeue()
-            all.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open" OrElse b.Text = "OK").PerformClick()
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Ticker.Stop()
-        Ticker.Dispose()
-    End Sub
-
-End Class
-
 ''' <summary>J13: the record window saved as record file, CSV and Excel sheet.</summary>
 Public Class SaveTests
 

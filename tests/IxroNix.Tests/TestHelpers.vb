@@ -134,25 +134,35 @@ Public Class DialogAnswerer
 
 End Class
 
-''' <summary>Answers the open and save dialogs with the given file name and counts them.</summary>
+''' <summary>
+''' Answers the file and folder dialogs (under Mono a form of their own): types the queued path, or
+''' else the path given, into the file name box and presses Save/Open/OK once a dialog.
+''' </summary>
 Public Class FileDialogAnswerer
     Implements IDisposable
 
-    Private WithEvents Ticker As New System.Windows.Forms.Timer With {.Interval = 100}
+    Private WithEvents Ticker As New System.Windows.Forms.Timer With {.Interval = 60}
+    Private ReadOnly Done As New HashSet(Of Form)
     Private ReadOnly FileName As String
+    Public ReadOnly Paths As New Queue(Of String)
+    Public ReadOnly Seen As New List(Of String)
     Public Answered As Integer
 
-    Public Sub New(ByVal fileName As String)
+    Public Sub New(Optional ByVal fileName As String = Nothing)
         Me.FileName = fileName
         Ticker.Start()
     End Sub
 
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Visible OrElse Not f.Modal OrElse Not f.GetType().FullName.EndsWith("DialogForm") Then Continue For
-            f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+            If Not f.Visible OrElse Not f.Modal OrElse f.GetType().Name <> "DialogForm" OrElse Not Done.Add(f) Then Continue For
+            Seen.Add(f.Text)
             Answered += 1
-            CType(f.AcceptButton, Button).PerformClick()
+            Dim all = DialogAnswerer.AllControls(f)
+            Dim name = all.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+            Dim path As String = If(Paths.Count > 0, Paths.Dequeue(), FileName)
+            If name IsNot Nothing AndAlso path IsNot Nothing Then name.Text = path
+            all.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open" OrElse b.Text = "OK").PerformClick()
         Next
     End Sub
 
