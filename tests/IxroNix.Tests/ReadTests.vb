@@ -137,6 +137,62 @@ Public Class ReadTests
                End Sub)
     End Sub
 
+    Private Shared Function RowText(ByVal r As DataGridViewRow) As String
+        Return String.Concat(r.Cells.Cast(Of DataGridViewCell).Skip(1).Select(Function(c) CStr(c.Value)))
+    End Function
+
+    <Fact>
+    Public Sub J2_VersionGivesWindowAndLineLength_UnknownVersionGivesTheError()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim v12 = Ui.TempFile("v12.txt", Lines(H13("P12", "V01.20"), D13("4111111111111111", 600), T13(1)))
+                       Dim v133 = Ui.TempFile("v133.txt", Lines(H13("P133", "V01.33"), D13("4111111111111111", 700), T13(1).PadRight(700)))
+                       Dim v14 = Ui.TempFile("v14.txt", Lines(H14("P14"), D14("4111111111111111"), T14(1)))
+                       Dim bad = Ui.TempFile("bad.txt", Lines(H14("PBAD").Replace("V01.4", "V02.1"), D14("4111111111111111")))
+                       Dim main = Ui.StartMain(v12, v133, v14, bad)
+                       Assert.Equal({GetType(f_TamaShow13), GetType(f_TamaShow13), GetType(f_TamaShow14)}, main.TAMForms.Select(Function(f) f.GetType()).ToArray())
+                       For Each w In main.TAMForms
+                           Assert.Equal(Color.Empty, Detail(w).Rows(0).Cells(0).Style.ForeColor)
+                       Next
+                       Assert.Equal(1, boxes.Seen.Count)
+                       Assert.Contains(Global.IxroNix.My.Resources.ErrWrongVersion & vbNewLine & "bad.txt", boxes.Seen(0))
+                       Finish(main)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J2_WrongLengthsFittedAndMarked_LogicalFilesSplit_EarlyCommentsGoToTheFirst()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim main = Ui.StartMain(Ui.TempFile("two14.txt", TwoLogical14()))
+                       Dim rows = Detail(main.TAMForms(0)).Rows
+                       Assert.Equal({850, 850, 850}, rows.Cast(Of DataGridViewRow).Select(Function(r) RowText(r).Length).ToArray())
+                       Assert.Equal({Color.Empty, Color.Red, Color.Red}, rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Style.ForeColor).ToArray())
+                       Assert.Equal(String.Format(Global.IxroNix.My.Resources.MsgLengthAdjusted, 855), rows(2).Cells(0).ToolTipText)
+                       Assert.Equal(String.Format(Global.IxroNix.My.Resources.MsgLengthAdjusted, 700), rows(1).Cells(0).ToolTipText)
+                       Assert.DoesNotContain("EXTRA", RowText(rows(2)))
+                       Assert.Equal(2, main.TAMForms.Count)
+                       Assert.Equal(1, Detail(main.TAMForms(1)).Rows.Count)
+                       Dim comments = Function(w As Form) MyFunctions.RealDataGrid(w, "lstError").Rows.Cast(Of DataGridViewRow).Select(Function(r) Trim(RowText(r))).ToArray()
+                       Assert.Equal({"# after details", "# first comment", "# second comment"}, comments(main.TAMForms(0)).OrderBy(Function(c) c).ToArray())
+                       Assert.Empty(comments(main.TAMForms(1)))
+                       Assert.Empty(boxes.Seen)
+                       Finish(main)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FieldsCountUtf8Bytes()
+        Assert.Equal("ÄB", MyFunctions.Convert2MaxLength("ÄBC", 3, "A"c))
+        Assert.Equal("ÄB ", MyFunctions.Convert2MaxLength("ÄB", 4, "A"c))
+        Assert.Equal("0042", MyFunctions.Convert2MaxLength("42", 4, "N"c))
+        Assert.Equal("Ä", MyFunctions.ConvertUTF8String("XÄY", 1, 2))
+        Assert.Equal("Y", MyFunctions.ConvertUTF8String("XÄY", 3, 1))
+        Assert.Equal("", MyFunctions.ConvertUTF8String("XÄY", 0, 0))
+    End Sub
+
     ''' <summary>Answers Mono's open dialog: types the names into its file-name box and presses Open.</summary>
     Public Class FileDialogAnswer
         Implements IDisposable
