@@ -34,6 +34,7 @@ Public Class f_Main
 
         InitializeComponent()
         tstxtSearch.TextBox.MinimumSize = tstxtSearch.Size 'Mono lays a ToolStripTextBox out 0 pixels wide otherwise.
+        ssStatusStrip.MinimumSize = New Size(0, 22) 'Mono shrinks the status strip to 5 pixels (its text unseen) while its label is empty.
 
         Try
             ' Only the first two letters count, so "de-AT" shows "Deutsch". A setting shorter than
