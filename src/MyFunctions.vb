@@ -1016,6 +1016,7 @@ Module MyFunctions
                     End If
                 Next
             Next
+            dgv.Invalidate() ' Mono repaints no cell whose style changed.
 
         Catch ex As Exception
             ErrMsg(ex.Message, "ClearSelection")
@@ -2626,6 +2627,7 @@ Module MyFunctions
 
                     End With
                 Next
+                ListForm.dgvLogicalFiles.Invalidate() ' Mono repaints no cell whose style changed.
 
             End If
         Catch ex As Exception
