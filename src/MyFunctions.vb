@@ -1333,6 +1333,7 @@ Module MyFunctions
         End If
 
         Mydgv.ResumeLayout()
+        Mydgv.Invalidate() ' Mono does not repaint a cell after its style changes.
     End Sub
 
     ''' <summary>

@@ -3,7 +3,7 @@ Public Class ViewerTests
 
     ''' <summary>A folder outside the temporary one, whose files the list keeps with their path.</summary>
     Private Shared Function ReadRecordFile(ByVal main As f_Main) As String
-        Dim dir = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "viewer-" & Guid.NewGuid().ToString("N"))
+        Dim dir = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "ixronix-viewer-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(dir)
         Dim path = IO.Path.Combine(dir, "two.txt")
         IO.File.WriteAllText(path, Records.Text(vbCrLf))
