@@ -57,10 +57,6 @@ Public Class RecordWindowTests
         GC.WaitForPendingFinalizers()
     End Sub
 
-    Private Shared Function Grid(ByVal w As Form, ByVal name As String) As DataGridView
-        Return MyFunctions.RealDataGrid(w, name)
-    End Function
-
     ''' <summary>Raises a control's event as a user's action does (its protected On… method).</summary>
     Private Shared Sub Raise(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)
         target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})

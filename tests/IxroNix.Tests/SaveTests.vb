@@ -65,6 +65,15 @@ End Module
 ''' <summary>J13: the record window saved as record file, CSV and Excel sheet.</summary>
 Public Class SaveTests
 
+    ''' <summary>The saved file, read as f_Main reads one, gives the window's header, rows and trailer.</summary>
+    Private Shared Sub ReadsBackTheSame(ByVal main As f_Main, ByVal tam As Form, ByVal saved As String)
+        Assert.True(New c_ReadFiles().ReadFile_Step_2(saved, True))
+        Dim back = main.TAMForms(1)
+        For Each name In {"lstDetail", "lstHeader", "lstTrailer"}
+            Assert.Equal(Rows(Grid(tam, name)), Rows(Grid(back, name)))
+        Next
+    End Sub
+
     Private Shared Function Folder() As String
         Dim dir As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ixronix-out-" & Guid.NewGuid().ToString("N"))).FullName
         My.Settings.PathWrite = dir & IO.Path.DirectorySeparatorChar
@@ -88,11 +97,7 @@ Public Class SaveTests
                        Dim lines = IO.File.ReadAllLines(saved)
                        Assert.Equal(4, lines.Length)
                        Assert.Equal("TM00004", lines(3))
-                       Assert.True(New c_ReadFiles().ReadFile_Step_2(saved, True))
-                       Dim back = main.TAMForms(1)
-                       Assert.Equal(Rows(Grid(tam, "lstDetail")), Rows(Grid(back, "lstDetail")))
-                       Assert.Equal(Rows(Grid(tam, "lstHeader")), Rows(Grid(back, "lstHeader")))
-                       Assert.Equal(Rows(Grid(tam, "lstTrailer")), Rows(Grid(back, "lstTrailer")))
+                       ReadsBackTheSame(main, tam, saved)
                        Finish(main)
                    End Using
                End Sub)
@@ -113,11 +118,7 @@ Public Class SaveTests
                        Dim lines = IO.File.ReadAllLines(saved)
                        Assert.Equal({600, 600, 6}, lines.Skip(1).Select(Function(l) l.Length).ToArray())
                        Assert.Equal("T00004", lines(3))
-                       Assert.True(New c_ReadFiles().ReadFile_Step_2(saved, True))
-                       Dim back = main.TAMForms(1)
-                       Assert.Equal(Rows(Grid(tam, "lstDetail")), Rows(Grid(back, "lstDetail")))
-                       Assert.Equal(Rows(Grid(tam, "lstHeader")), Rows(Grid(back, "lstHeader")))
-                       Assert.Equal(Rows(Grid(tam, "lstTrailer")), Rows(Grid(back, "lstTrailer")))
+                       ReadsBackTheSame(main, tam, saved)
                        Finish(main)
                    End Using
                End Sub)
