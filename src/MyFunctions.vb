@@ -947,9 +947,9 @@ Module MyFunctions
 
         'Save Path as newly set path
         '------------------------------
-        filearray = Split(myFileName, "\")
+        filearray = Split(myFileName, MySep)
 
-        ' The folder is everything before the last "\" segment, trailing "\" included, and becomes
+        ' The folder is everything before the last separator, the separator included, and becomes
         ' the start folder of the next dialog: "D:\Out\a.csv" stores "D:\Out\".
         Filename = filearray(filearray.Length - 1)
 
@@ -2033,7 +2033,7 @@ Module MyFunctions
                 ' The trailing space separates the chosen name from the suffix that
                 ' WriteSummaryFile adds: "Summary File" becomes "Summary File B13.tamara".
                 OutFile = .FileName & " "
-                Dim filearray() As String = Split(.FileName, "\")
+                Dim filearray() As String = Split(.FileName, MySep)
                 Dim filename As String = filearray(filearray.Length - 1)
                 My.Settings.PathWrite = .FileName.Substring(0, .FileName.Length - filename.Length)
             Else : Return False

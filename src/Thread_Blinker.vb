@@ -18,12 +18,14 @@ Public Class Thread_Blinker
             ' pass instead of waiting for a value it may never reach.
             If TimeOld + 300 < Now.Millisecond Or TimeOld > 599 Then
                 ' _ShowHide starts True, so the first toggle shows the text.
+                ' The label is set on its owner's thread: under Mono, text set from this thread
+                ' corrupts the drawing of the window (seen as a crash in libgdiplus).
                 If _ShowHide Then
                     _ShowHide = False
-                    _MyControl.Text = _MyText
+                    _MyControl.Owner.Invoke(New Action(Sub() _MyControl.Text = _MyText))
                 Else
                     _ShowHide = True
-                    _MyControl.Text = ""
+                    _MyControl.Owner.Invoke(New Action(Sub() _MyControl.Text = ""))
                 End If
                 TimeOld = Now.Millisecond
             End If
