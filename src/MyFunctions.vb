@@ -1569,9 +1569,10 @@ Module MyFunctions
 
         Try
             ' Mono raises CellValidated before it stores the typed value (Windows after): check it once stored,
-            ' unless its grid was refilled meanwhile (a left service-description grid; its Leave checks it).
+            ' unless its grid was refilled meanwhile (a left service-description grid; its Leave checks it)
+            ' or it is still being edited.
             Dim EditedCell As DataGridViewTextBoxCell = TextCell
-            If TextCell.IsInEditMode Then TextCell.DataGridView.BeginInvoke(New MethodInvoker(Sub() If EditedCell.DataGridView IsNot Nothing Then ValidationOnly(EditedCell, AlfaNum, MaxLength))) : Return True
+            If TextCell.IsInEditMode Then TextCell.DataGridView.BeginInvoke(New MethodInvoker(Sub() If EditedCell.DataGridView IsNot Nothing AndAlso Not EditedCell.IsInEditMode Then ValidationOnly(EditedCell, AlfaNum, MaxLength))) : Return True
 
             'Convert : NOTHING to "0000000" (Number) or spaces (Alphanumeric) in order
             'to avoid crashing of the system.

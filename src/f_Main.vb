@@ -347,6 +347,8 @@ Public Class f_Main
     Private Sub tsmChangeValue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmChangeValue.Click
 
         ChangeForm.Visible = True
+        ' Mono: showing the form does not activate it, and its list is filled on activation.
+        ChangeForm.Activate()
 
     End Sub
 

@@ -84,6 +84,52 @@ Public Class ReportMetaSearchTests
                End Sub)
     End Sub
 
-    ''' <summary>A folder with a 1.3 B file and a 1.4 M file; "FINDME" stands in one detail of each.</summary>
+    ''' <summary>
+    ''' Special search in a folder with a 1.3 B file and a 1.4 M file, "FINDME" in one detail of each;
+    ''' the summary files go to its "out" folder, whose file names are returned.
+    ''' </summary>
+    Private Shared Function Search(ByVal main As f_Main, ByVal text As String, ByVal boxes As DialogAnswerer, ByRef dir As String) As String()
+        dir = IO.Path.GetDirectoryName(Ui.TempFile("b13.txt", File13("B", "123456789012", Detail13("A", "4111111111111111", "FINDME", "+", 1),
+                                                                        Detail13("A", "4222222222222222", "OTHER", "-", 2))))
+        IO.File.WriteAllText(IO.Path.Combine(dir, "m14.txt"), File14("M", "123456789012", Detail14("A", "4333333333333333", "OTHER", "+", 3),
+                                                                     Detail14("A", "4444444444444444", "FINDME", "-", 4)))
+        My.Settings.PathSpecialSearch = dir
+        Dim outDir = IO.Directory.CreateDirectory(IO.Path.Combine(dir, "out")).FullName
+        Using dialogs As New FileDialogAnswerer(IO.Path.Combine(outDir, "Summary File"))
+            boxes.Inputs.Enqueue(text)
+            main.tsbtnSpecialSearch.PerformClick()
+            Ui.Pump()
+        End Using
+        Return IO.Directory.GetFiles(outDir).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub SpecialSearchWritesSummaryAndMetaFilesPerTypeAndReadsThem()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim main = Ui.StartMain(), dir As String = Nothing
+                       Assert.Equal({"Summary File B13.meta", "Summary File B13.tamara", "Summary File M14.meta", "Summary File M14.tamara"}, Search(main, "FINDME", boxes, dir))
+                       Assert.Equal({"TAMARA Metafile", "Filename=" & IO.Path.Combine(dir, "m14.txt")}, IO.File.ReadAllLines(IO.Path.Combine(dir, "out", "Summary File M14.meta")))
+                       Assert.Equal({"FINDME", "FINDME"}, main.TAMForms.Select(Function(f) Grid(f, "lstDetail")).Select(
+                           Function(g) CStr(g.Rows.Cast(Of DataGridViewRow).Single().Cells("TRAVELLER_NAME").Value).Trim()).ToArray())
+                       Assert.Equal(2, main.ListForm.dgvLogicalFiles.Rows.Count)
+                       Finish(main)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SpecialSearchThatFindsNothingSaysSoAndWritesNothing()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim main = Ui.StartMain(), dir As String = Nothing
+                       Assert.Empty(Search(main, "NOTHERE", boxes, dir))
+                       Ui.Pump(1000)
+                       Assert.Contains(boxes.Seen, Function(s) s.Contains("Not found"))
+                       Assert.Empty(main.TAMForms)
+                       Finish(main)
+                   End Using
+               End Sub)
+    End Sub
 
 End Class
