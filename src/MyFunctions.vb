@@ -1882,6 +1882,20 @@ Module MyFunctions
 
 #End Region
 
+    Private CellTip As New ToolTip
+
+    ''' <summary>
+    ''' Mono's grids show a cell's tooltip only for error texts: the record windows' grids show the
+    ''' tooltip of the cell that the mouse enters here.
+    ''' </summary>
+    Public Sub ShowCellToolTip(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        Dim dgv As DataGridView = CType(sender, DataGridView)
+        CellTip.Hide(dgv)
+        If e.RowIndex > -1 AndAlso e.ColumnIndex > -1 AndAlso dgv(e.ColumnIndex, e.RowIndex).ToolTipText <> "" Then
+            CellTip.Show(dgv(e.ColumnIndex, e.RowIndex).ToolTipText, dgv, dgv.PointToClient(Cursor.Position) + New Drawing.Size(12, 16), 5000)
+        End If
+    End Sub
+
 #Region " Information about cards and companies "
 
     ''' <summary>

@@ -395,6 +395,12 @@ Public Class c_ReadFiles
           NewTAMARAForm = New f_TamaShow13
       End Select
       NewTAMARAForm.MdiParent = MainForm
+      ' Mono's grids show a cell's tooltip only for error texts (Windows for every cell).
+      If Type.GetType("Mono.Runtime") IsNot Nothing Then
+        For Each GridName As String In {"lstDetail", "lstServiceDescription"}
+          AddHandler MyFunctions.RealDataGrid(NewTAMARAForm, GridName).CellMouseEnter, AddressOf MyFunctions.ShowCellToolTip
+        Next
+      End If
       ' The number in the title is the form's index in TAMForms (the count before it is added).
       NewTAMARAForm.Text = Merchant & " / " & Format(MainForm.TAMForms.Count, "000") & " / " & NewTAMARAForm.Text
       'Aggiungo la form appena aggiunta all'elenco delle window presenti nel mdi.
