@@ -33,8 +33,7 @@ Public Class ChangeValueTests
     Public Sub ChangeDialogWritesTheValueIntoEveryRow()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
-                       Dim main = Ui.StartMain(Ui.TempFile("a.txt", File14("M", "123456789012", Detail14("A", "4111111111111111", "SMITH", "+", 1),
-                                                                             Detail14("A", "4222222222222222", "MILLER", "-", 2))))
+                       Dim main = Start14("M")
                        Dim tam = main.TAMForms(0)
                        Dim pop = OpenDialog(main, tam)
                        Apply(pop, 8, "Newman", True, False)
@@ -105,8 +104,7 @@ Public Class ChangeValueTests
     Public Sub NewSerialNumbersAndSignReversalIn13And14()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
-                       Dim main = Ui.StartMain(Ui.TempFile("a.txt", File14("M", "123456789012", Detail14("A", "4111111111111111", "SMITH", "+", 1),
-                                                                             Detail14("A", "4222222222222222", "MILLER", "-", 2))))
+                       Dim main = Start14("M")
                        Call New c_ReadFiles().ReadFile_Step_2(Ui.TempFile("b.txt", File13("B", "123456789012", Detail13("A", "4111111111111111", "SMITH", "+", 1),
                                                                                     Detail13("A", "4222222222222222", "MILLER", "-", 2))), True)
                        Dim t14 = main.TAMForms(0), t13 = main.TAMForms(1)

@@ -16,20 +16,13 @@ Public Class ReportMetaSearchTests
                "Recordno. Fieldno. Advice" & vbCrLf & "     2      39       check DBI field" & vbCrLf & vbCrLf
     End Function
 
-    Private Shared Function Load(ByVal type As String) As f_Main
-        Dim main = Ui.StartMain(Ui.TempFile("a.txt", File14(type, "123456789012", Detail14("A", "4111111111111111", "SMITH", "+", 1),
-                                                              Detail14("A", "4222222222222222", "MILLER", "-", 2))))
-        Activate(main.TAMForms(0))
-        Return main
-    End Function
-
     <Theory>
     <InlineData(False)>
     <InlineData(True)>
     Public Sub MatchReportMarksErrorRecordAndDbiField(ByVal german As Boolean)
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
-                       Dim main = Load("M")
+                       Dim main = Start14("M")
                        dialogs.Paths.Enqueue(Ui.TempFile("r.txt", Report(german, "TM-MA", "123456789012", Rows4)))
                        main.tsmMatchReport.PerformClick()
                        Ui.Pump()
@@ -50,7 +43,7 @@ Public Class ReportMetaSearchTests
     Public Sub MatchReportStopsOnWrongTypePartnerIdOrCount(ByVal type As String, ByVal code As String, ByVal pid As String, ByVal count As Integer, ByVal message As String)
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
-                       Dim main = Load(type)
+                       Dim main = Start14(type)
                        dialogs.Paths.Enqueue(Ui.TempFile("r.txt", Report(False, code, pid, count)))
                        main.tsmMatchReport.PerformClick()
                        Ui.Pump()
@@ -65,7 +58,7 @@ Public Class ReportMetaSearchTests
     Public Sub MetaFileNamesBecomeRowTooltipsWhenTheCountFits()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
-                       Dim main = Load("M")
+                       Dim main = Start14("M")
                        dialogs.Paths.Enqueue(Ui.TempFile("x.meta", "TAMARA Metafile" & vbCrLf & "Filename=/d/one.txt" & vbCrLf & "Filename=/d/two.txt" & vbCrLf & "Filename=/d/three.txt" & vbCrLf))
                        main.tsbtnMetaFile.PerformClick()
                        Ui.Pump()

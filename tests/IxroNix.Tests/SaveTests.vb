@@ -35,6 +35,14 @@ Friend Module RecordData
         Return header & vbCrLf & String.Join(vbCrLf, details) & vbCrLf & "T" & (details.Length + 2).ToString("00000") & vbCrLf
     End Function
 
+    ''' <summary>Starts the program with a 1.4 file of the given type (SMITH +1, MILLER -2) and activates its window.</summary>
+    Public Function Start14(ByVal type As String) As f_Main
+        Dim main = Ui.StartMain(Ui.TempFile("a.txt", File14(type, "123456789012", Detail14("A", "4111111111111111", "SMITH", "+", 1),
+                                                              Detail14("A", "4222222222222222", "MILLER", "-", 2))))
+        Activate(main.TAMForms(0))
+        Return main
+    End Function
+
     ''' <summary>Brings a record window to the front as a click on it does.</summary>
     Public Sub Activate(ByVal frm As Form)
         frm.Activate()
@@ -130,10 +138,8 @@ Public Class SaveTests
     Public Sub CsvHoldsHeaderBlankLineCaptionsAndRowsWithTheSeparator(ByVal sep As Char)
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
-                       Dim main = Ui.StartMain(Ui.TempFile("a.txt", File14("M", "123456789012", Detail14("A", "4111111111111111", "SMITH", "+", 1),
-                                                                             Detail14("A", "4222222222222222", "MILLER", "-", 2))))
+                       Dim main = Start14("M")
                        Dim tam = main.TAMForms(0)
-                       Activate(tam)
                        Dim dir = Folder()
                        If sep = ","c Then main.tsmCSV1.PerformClick() Else main.tsmCSV2.PerformClick()
                        Ui.Pump()
