@@ -211,6 +211,7 @@ Module MyFunctions
                 If TAMForm.Text = FormText Then
                     TAMForm.BringToFront()
                     TAMForm.Activate()
+                    EnableItems(True) ' Mono raises no Activated for a window that took the focus as it came to the front.
                     Exit For
 
                 End If
@@ -1955,6 +1956,7 @@ Module MyFunctions
                         .ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.Raised
                         .RowHeadersDefaultCellStyle.BackColor = MyColor
                         .RowHeadersBorderStyle = DataGridViewHeaderBorderStyle.Raised
+                        .Invalidate() ' Mono repaints no grid whose colours changed until the next click in it.
 
                         If .Name = "lstServiceDescription" Then
                             For Each MyRow In .Rows

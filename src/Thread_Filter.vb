@@ -208,7 +208,7 @@ Public Class Thread_Filter
                             Exit Try
                         End If
                         strValue = MyRow.Cells(ChosenColumn.Name).Value.ToString()
-                        If oldStrValue <> strValue Then
+                        If Not TmpList.Contains(strValue) Then ' Mono's sort may leave equal values apart.
                             TmpList.Add(strValue)
                             oldStrValue = strValue
                         End If

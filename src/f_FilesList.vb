@@ -78,10 +78,11 @@ Public Class f_FilesList
     End Sub
 
     Private Sub f_FilesList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing this list ends the whole application. Mono closes this form again from
-        ' Application.Exit, which is not passed on a second time.
+        ' Closing this list ends the whole application; the main window's closing ends it itself
+        ' (under Mono an exit in its middle fails on the disposed main window). Mono closes this
+        ' form again from Application.Exit, which is not passed on a second time.
         Static Exiting As Boolean
-        If Not Exiting Then Exiting = True : Application.Exit()
+        If Not Exiting And e.CloseReason <> CloseReason.MdiFormClosing Then Exiting = True : Application.Exit()
     End Sub
 
     Private Sub dgvLogicalFiles_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvLogicalFiles.DoubleClick

@@ -369,6 +369,7 @@ FineOK:
             MyGrid = RealDataGrid(MyForm, dgvName)
 
             lstFieldNames.Items.Clear()
+            dgvValue.EndEdit() ' Mono fails in painting a grid whose columns were cleared while a cell was being edited.
             dgvValue.Columns.Clear()
 
             If dgvName = "lstServiceDescription" Then

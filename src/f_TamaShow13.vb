@@ -132,8 +132,9 @@ Partial Public Class f_TamaShow13
     End Sub
 
     Private Sub f_TamaShow13_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing is always cancelled, so this instance stays alive and CloseFormFake handles the
-        ' close instead.
+        ' Closing is cancelled, so this instance stays alive and CloseFormFake handles the
+        ' close instead; the main window's closing closes it.
+        If e.CloseReason = CloseReason.MdiFormClosing Then Exit Sub
         e.Cancel = True
         CloseFormFake(Me)
     End Sub

@@ -71,8 +71,9 @@ Public Class f_TamaShow14
     End Sub
 
     Private Sub f_TamaShow14_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing is always cancelled here and handed to CloseFormFake, so a close request never
-        ' disposes the window through this path.
+        ' Closing is cancelled here and handed to CloseFormFake, so a close request never
+        ' disposes the window through this path; the main window's closing closes it.
+        If e.CloseReason = CloseReason.MdiFormClosing Then Exit Sub
         e.Cancel = True
         CloseFormFake(Me)
     End Sub

@@ -44,6 +44,28 @@ Public Class ChangeValueTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub DialogActivatedAgainWhileAValueIsTypedRefillsItsList()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim main = Start14("M")
+                       Dim tam = main.TAMForms(0)
+                       Dim pop = OpenDialog(main, tam)
+                       pop.lstFieldNames.SelectedIndex = 8
+                       pop.dgvValue.CurrentCell = pop.dgvValue.Rows(0).Cells(8)
+                       pop.dgvValue.BeginEdit(False)
+                       pop.dgvValue.EditingControl.Text = "Half typed"
+                       pop = OpenDialog(main, tam)
+                       Assert.Equal(pop.lstFieldNames.Items.Count, pop.dgvValue.Columns.Count)
+                       Apply(pop, 8, "Newman", True, False)
+                       Assert.Equal("NEWMAN".PadRight(30), CStr(Grid(tam, "lstDetail").Rows(1).Cells(8).Value))
+                       Assert.Equal({"IxroNix | Ready"}, boxes.Seen)
+                       pop.Close()
+                       Finish(main)
+                   End Using
+               End Sub)
+    End Sub
+
     ''' <summary>Rows: SMITH, empty, empty but hidden. N = new value, S = SMITH, E = empty.</summary>
     <Theory>
     <InlineData(True, True, "NNE")>

@@ -250,6 +250,13 @@ Public Class RecordWindowTests
                        Dim det = Grid(w, "lstDetail")
                        w.tsFilter.PerformClick()
                        Dim column = CType(w.tsFilter.DropDownItems("TRANSACTION_TYPE"), ToolStripDropDownItem)
+                       ' each value once, also where the grid's sort leaves equal values apart (the two numbers are one Double)
+                       det.Rows(1).Cells(3).Value = "9007199254740993"
+                       det.Rows(0).Cells(3).Value = "9007199254740992" : det.Rows(2).Cells(3).Value = "9007199254740992"
+                       Dim cards = CType(w.tsFilter.DropDownItems("CARD_NUMBER"), ToolStripDropDownItem)
+                       cards.PerformClick()
+                       Ui.Pump()
+                       Assert.Equal(2, cards.DropDownItems.Count)
                        Assert.Null(w.tsFilter.DropDownItems("D_RECORD_TYPE"))
                        column.PerformClick()
                        Ui.Pump()

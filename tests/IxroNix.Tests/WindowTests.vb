@@ -30,9 +30,13 @@ Public Class WindowTests
                        main.tsbtnShowList.PerformClick()
                        Ui.Pump()
                        Assert.Same(main.ListForm, main.ActiveMdiChild)
+                       ' the list's toolbar merged; the window manager gives the focus to the window before its activation
+                       GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main.ListForm, {EventArgs.Empty})
+                       main.ActiveControl = second
                        main.tsbtnWindows.DropDownItems(second.Text).PerformClick()
                        Ui.Pump()
                        Assert.Same(second, main.ActiveMdiChild)
+                       Assert.NotNull(ToolStripManager.FindToolStrip("tsMain").Items("tsbtnColor"))
                        ' F4 hides the active record window and its menu entry
                        GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main, {New KeyEventArgs(Keys.F4)})
                        Ui.Pump()
