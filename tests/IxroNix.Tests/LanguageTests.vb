@@ -49,4 +49,22 @@ Public Class LanguageTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub MainWindowShowsTheStoredLanguage()
+        Dim oldLang = S.Language
+        Ui.Run(Sub()
+                   Dim oldCulture = Threading.Thread.CurrentThread.CurrentUICulture
+                   Try
+                       S.Language = "de-DE"
+                       Dim main = Ui.StartMain()
+                       Assert.Equal("Speichern unter", main.tsmSaveAs.Text)
+                       Assert.Equal("Dateien einlesen (F2)", main.tsbtnRead.ToolTipText)
+                       main.Close() : main.Dispose()
+                   Finally
+                       S.Language = oldLang
+                       Threading.Thread.CurrentThread.CurrentUICulture = oldCulture
+                   End Try
+               End Sub)
+    End Sub
+
 End Class
