@@ -2638,7 +2638,6 @@ Module MyFunctions
                                                           , SearchString)
                         If CounterPerForm <> 0 Then
                             TotalCounter += CounterPerForm
-                            StatusLabelMDI(ListForm).Text = TotalCounter.ToString & My.Resources.StatusMatches
                             .Cells(0).Style.BackColor = Drawing.Color.Chartreuse
                         Else
                             .Cells(0).Style.BackColor = Drawing.Color.Empty
@@ -2646,6 +2645,7 @@ Module MyFunctions
 
                     End With
                 Next
+                StatusLabelMDI(ListForm).Text = TotalCounter.ToString & My.Resources.StatusMatches
                 ListForm.dgvLogicalFiles.Invalidate() ' Mono repaints no cell whose style changed.
 
             End If
