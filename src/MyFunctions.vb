@@ -791,9 +791,9 @@ Module MyFunctions
     End Function
 
     ''' <summary>
-    ''' Writes each row as one line of cell values joined by Separator, through sWriter, which the
-    ''' caller must have opened. WriteAll includes hidden rows. A cell holding Nothing is set to ""
-    ''' in the grid itself before it is written.
+    ''' Writes each row as one line of the visible columns' values joined by Separator, through
+    ''' sWriter, which the caller must have opened. WriteAll includes hidden rows. A cell holding
+    ''' Nothing is set to "" in the grid itself before it is written.
     ''' </summary>
     Private Function DGVLine(ByVal RowList As DataGridViewRowCollection _
                              , ByVal WriteAll As Boolean _
@@ -807,7 +807,7 @@ Module MyFunctions
                 If WriteAll Or MyRow.Visible Then
                     For Each MyCell In MyRow.Cells
                         If MyCell.Value Is Nothing Then MyCell.Value = ""
-                        MyStringBuilder.Append(MyCell.Value.ToString & Separator)
+                        If MyCell.OwningColumn.Visible Then MyStringBuilder.Append(MyCell.Value.ToString & Separator)
                     Next
                     'Remove last ";"
                     MyStringBuilder.Remove(MyStringBuilder.Length - 1, 1)

@@ -140,6 +140,7 @@ Public Class SaveTests
                    Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
                        Dim main = Start14("M")
                        Dim tam = main.TAMForms(0)
+                       main.tsmHideShow.PerformClick()
                        Dim dir = Folder()
                        If sep = ","c Then main.tsmCSV1.PerformClick() Else main.tsmCSV2.PerformClick()
                        Ui.Pump()
@@ -150,8 +151,12 @@ Public Class SaveTests
                        Assert.Equal(header.ColumnCount, lines(1).Split(sep).Length)
                        Assert.Equal("123456789012", lines(1).Split(sep)(3))
                        Assert.Equal("", lines(2))
-                       Assert.Equal(detail.ColumnCount, lines(3).Split(sep).Length)
-                       Assert.Equal("MILLER", lines(5).Split(sep)(8).Trim())
+                       ' Empty columns hidden: captions and data hold the visible columns alike.
+                       Dim shown = detail.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).ToList()
+                       Assert.InRange(shown.Count, 2, detail.ColumnCount - 1)
+                       Assert.Equal(String.Join(sep, shown.Select(Function(c) c.HeaderText)), lines(3))
+                       Assert.Equal(shown.Count, lines(5).Split(sep).Length)
+                       Assert.Equal("MILLER", lines(5).Split(sep)(shown.IndexOf(detail.Columns("TRAVELLER_NAME"))).Trim())
                        Finish(main)
                    End Using
                End Sub)
