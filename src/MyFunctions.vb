@@ -585,7 +585,7 @@ Module MyFunctions
         'Headerline Color of the dashboard
         InterColor = HeaderGrid.ColumnHeadersDefaultCellStyle.BackColor
 
-        BackColorString = "#" & Hex(InterColor.R) & Hex(InterColor.G) & Hex(InterColor.B)
+        BackColorString = "#" & InterColor.R.ToString("X2") & InterColor.G.ToString("X2") & InterColor.B.ToString("X2")
         ' Orange has a blue component of 0, and Hex(0) is a single "0". The literal "00" keeps the
         ' colour at six hex digits.
         BackColorStringHI = "#" & Hex(Drawing.Color.Orange.R) & Hex(Drawing.Color.Orange.G) & "00"
