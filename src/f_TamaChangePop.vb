@@ -275,11 +275,11 @@ FineOK:
         ' Answering No leaves every row unchanged.
         If MsgBox(My.Resources.MsgTransNoChangesAll, MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
-        ' Serial column index is 9 in f_TamaShow14 and 49 in other views.
+        ' Serial column index is 9 in f_TamaShow14 and 45 (TransactionCode) in other views.
         If MyForm.Name = "f_TamaShow14" Then
             Chip = 9
         Else
-            Chip = 49
+            Chip = 45
         End If
 
         With MyCompleteString
