@@ -217,14 +217,14 @@ Public Class f_TamaChangePop
                         ''Write all cell if they are visible
                         For Each MyRow In MyGrid.Rows
                             If MyRow.Visible Then
-                                MyRow.Cells(lstFieldNames.SelectedIndex).Value = CellValue
+                                MyRow.Cells(dgvValue.Columns(lstFieldNames.SelectedIndex).Name).Value = CellValue
                             End If
                         Next
                     Case 1
                         ''''''' SWITCH 2
                         ''Write all cell regardless they are visible
                         For Each MyRow In MyGrid.Rows
-                            MyRow.Cells(lstFieldNames.SelectedIndex).Value = CellValue
+                            MyRow.Cells(dgvValue.Columns(lstFieldNames.SelectedIndex).Name).Value = CellValue
                         Next
                     Case 2
                         ''''''' SWITCH 3
@@ -233,7 +233,7 @@ Public Class f_TamaChangePop
                             ' This local shadows the MyCell field, so the input cell taken from
                             ' dgvValue stays untouched.
                             Dim MyCell As DataGridViewCell
-                            MyCell = MyRow.Cells(lstFieldNames.SelectedIndex)
+                            MyCell = MyRow.Cells(dgvValue.Columns(lstFieldNames.SelectedIndex).Name)
                             If MyRow.Visible Then
                                 CurrentValue = MyCell.Value.ToString
                                 If Replace(CurrentValue, AlfaNum, "").Length = 0 Then
@@ -247,7 +247,7 @@ Public Class f_TamaChangePop
                         ''Write all cell regardless they are visible and if AlfaNum check is passed
                         For Each MyRow In MyGrid.Rows
                             Dim MyCell As DataGridViewCell
-                            MyCell = MyRow.Cells(lstFieldNames.SelectedIndex)
+                            MyCell = MyRow.Cells(dgvValue.Columns(lstFieldNames.SelectedIndex).Name)
                             CurrentValue = MyCell.Value.ToString
                             If Replace(CurrentValue, AlfaNum, "").Length = 0 Then
                                 MyCell.Value = CellValue
@@ -407,7 +407,7 @@ FineOK:
             ' lstServiceDescription. Only the first character of column 4 is used.
             Return CChar(dgv.Rows(lstFieldNames.SelectedIndex).Cells(4).Value.ToString)
         Else
-            Return AlphaOrNumeric(lstFieldNames.SelectedIndex)
+            Return AlphaOrNumeric(MyGrid.Columns(dgvValue.Columns(lstFieldNames.SelectedIndex).Name).Index)
         End If
     End Function
 

@@ -30,13 +30,15 @@ Public Class ChangeValueTests
     End Sub
 
     <Fact>
-    Public Sub ChangeDialogWritesTheValueIntoEveryRow()
+    Public Sub ChangeDialogWritesTheValueIntoTheChosenFieldOfEveryRow()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main = Start14("M")
                        Dim tam = main.TAMForms(0)
+                       ' Hidden empty columns before it: the field's list index is not its column index.
+                       main.tsmHideShow.PerformClick()
                        Dim pop = OpenDialog(main, tam)
-                       Apply(pop, 8, "Newman", True, False)
+                       Apply(pop, pop.dgvValue.Columns("TRAVELLER_NAME").Index, "Newman", True, False)
                        Assert.Equal({"NEWMAN".PadRight(30), "NEWMAN".PadRight(30)}, Grid(tam, "lstDetail").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(8).Value)).ToArray())
                        pop.Close()
                        Finish(main)
