@@ -42,9 +42,9 @@ Public Class f_Settings
         Dim MySubKey As String
         Dim MyFinalClass As String
 
-        ' The executable path is quoted because it contains spaces, and "%1" stands for the opened
-        ' file.
-        MyFinalClass = """" & My.Application.Info.DirectoryPath & "\BravoVel Tamara Viewer.exe"" ""%1"""
+        ' The running program's path is quoted because it may contain spaces, and "%1" stands for
+        ' the opened file.
+        MyFinalClass = """" & Application.ExecutablePath & """ ""%1"""
 
         MySubKey = "HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\"
         If MsgBox(MyMessage, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then

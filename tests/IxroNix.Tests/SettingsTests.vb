@@ -79,7 +79,7 @@ Public Class SettingsTests
                            For Each ext In exts
                                Assert.Contains(ext & " created", f.txtInfo.Text)
                            Next
-                           Assert.EndsWith("IxroNix.exe"" ""%1""", CStr(root.OpenSubKey("." & exts(0) & "\shell\open\command").GetValue("")).Replace("BravoVel Tamara Viewer", "IxroNix"))
+                           Assert.Equal("""" & Application.ExecutablePath & """ ""%1""", CStr(root.OpenSubKey("." & exts(0) & "\shell\open\command").GetValue("")))
                            f.tsbtnShowCurrent.PerformClick()
                            Assert.Equal(exts.Length, f.txtInfo.Lines.Count(Function(l) l.EndsWith("""%1""")))
                        Finally
