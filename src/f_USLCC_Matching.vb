@@ -747,7 +747,7 @@ Public Class f_USLCC_Matching
                 .Cells(1).Value = rowPICT.Cells("TICKET-NO").Value.ToString
                 .Cells(2).Value = rowPICT.Cells("FEP-SEGMENT").Value.ToString
                 .Cells(3).Value = rowPICT.Cells("INFO").Value.ToString
-                .Cells(4).Value = rowTam.Cells("INVOICE_NUMBER").Value.ToString
+                .Cells(4).Value = rowTam.Cells(If(dgvTAM.Columns.Contains("INVOICE_NUMBER"), "", "MERCHANT_") & "INVOICE_NUMBER").Value.ToString
             End With
             Dim sDBiC(1) As Char
             Dim mReader As New StringReader(rowPICT.Cells("MISSING_DBI").Value.ToString)
