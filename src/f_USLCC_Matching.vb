@@ -421,8 +421,7 @@ Public Class f_USLCC_Matching
                 CelPict.Selected = False
             Next
 
-            ' Only key cells are selected, so the SelectedCells loops below compare key against
-            ' key.
+            ' Only key cells are selected, so the loops below compare key against key.
             For Each Row In dgvPICT.Rows
                 Row.Cells("KeyColumn").Selected = True
             Next
@@ -447,7 +446,10 @@ Public Class f_USLCC_Matching
         Try
 
             For Each CelPict In dgvPICT.SelectedCells
-                For Each CelTAM In dgvTAM.SelectedCells
+                ' The rows' key cells, not dgvTAM.SelectedCells: under Mono removing the row that
+                ' holds the current cell resets dgvTAM's selection.
+                For Each Row In dgvTAM.Rows
+                    CelTAM = Row.Cells("KeyColumn")
                     If CelPict.Value.ToString = CelTAM.Value.ToString Then
                         ' The colour is set before CreateUploadRecord. If no upload record can be
                         ' built, the row stays in the grid with this colour.

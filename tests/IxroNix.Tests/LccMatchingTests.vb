@@ -83,6 +83,25 @@ Public Class LccMatchingTests
     End Sub
 
     <Fact>
+    Public Sub OneMatchFrom14PairsEveryEqualKeyWithItsMerchantInvoiceNumber()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim det = Function(inv As String) Put(850, 0, Detail14("A", "4111111111111111", "SMITH JOHN", "+", 12550).Substring(0, 145), 26, "2791234567", 316, inv)
+                       Dim f = OpenMatching(Ui.StartMain(Ui.TempFile("lcc14.txt", File14("M", "123456789012", det("INV-A"), det("INV-B")))))
+                       Dim main = CType(f.MdiParent, f_Main)
+                       f.tsDateFormat.SelectedIndex = 0
+                       OpenPict(f, Pict(";", "Smith John;10.01.2024;125,50;2791111111;4111;FRAMUC;;EUR;A;x",
+                                        "Smith John;10.01.2024;125,50;2792222222;4111;FRAMUC;;EUR;A;y"))
+                       f.tsbtnMatch.PerformClick()
+                       Assert.Equal({0, 0}, {f.dgvPICT.Rows.Count, f.dgvTAM.Rows.Count})
+                       Assert.Equal({"INV-A", "INV-B"}, f.dgvMini.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(4).Value).Trim()).OrderBy(Function(v) v).ToArray())
+                       Assert.Empty(boxes.Seen.Where(Function(s) s.Contains("Error")))
+                       main.Close() : main.Dispose()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PictKeysFollowDateFormatAndFieldSeparator()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
