@@ -67,7 +67,7 @@ Public Class LccMatchingTests
                                         "Nobody;07.03.2024;5,00;9999999999;4333;MUCFRA;PK;EUR;A;z"))
                        Assert.Equal({"SMITHJOHN2024030512550", "DOEJANE202403068000"}, Keys(f.dgvPICT))
                        f.tsbtnMatch.PerformClick()
-                       Assert.Contains(boxes.Seen, Function(s) s.EndsWith("All rows are matched."))
+                       Assert.Contains(boxes.Seen, Function(s) s.EndsWith("All matches are made."))
                        Assert.Equal({"DOEJANE202403068000"}, Keys(f.dgvPICT))
                        Assert.Equal(1, f.dgvTAM.Rows.Count)
                        Dim up As String = Path.Combine(Path.GetTempPath(), "ixronix-upload-" & Guid.NewGuid().ToString("N"))
