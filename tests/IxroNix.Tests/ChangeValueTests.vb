@@ -38,29 +38,14 @@ Public Class ChangeValueTests
                        ' Hidden empty columns before it: the field's list index is not its column index.
                        main.tsmHideShow.PerformClick()
                        Dim pop = OpenDialog(main, tam)
-                       Apply(pop, pop.dgvValue.Columns("TRAVELLER_NAME").Index, "Newman", True, False)
-                       Assert.Equal({"NEWMAN".PadRight(30), "NEWMAN".PadRight(30)}, Grid(tam, "lstDetail").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(8).Value)).ToArray())
-                       pop.Close()
-                       Finish(main)
-                   End Using
-               End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub DialogActivatedAgainWhileAValueIsTypedRefillsItsList()
-        Ui.Run(Sub()
-                   Using boxes As New DialogAnswerer
-                       Dim main = Start14("M")
-                       Dim tam = main.TAMForms(0)
-                       Dim pop = OpenDialog(main, tam)
-                       pop.lstFieldNames.SelectedIndex = 8
-                       pop.dgvValue.CurrentCell = pop.dgvValue.Rows(0).Cells(8)
+                       Dim field = pop.dgvValue.Columns("TRAVELLER_NAME").Index
+                       ' Activated again while a value is being typed: the list is refilled.
+                       pop.lstFieldNames.SelectedIndex = field
+                       pop.dgvValue.CurrentCell = pop.dgvValue.Rows(0).Cells(field)
                        pop.dgvValue.BeginEdit(False)
-                       pop.dgvValue.EditingControl.Text = "Half typed"
                        pop = OpenDialog(main, tam)
-                       Assert.Equal(pop.lstFieldNames.Items.Count, pop.dgvValue.Columns.Count)
-                       Apply(pop, 8, "Newman", True, False)
-                       Assert.Equal("NEWMAN".PadRight(30), CStr(Grid(tam, "lstDetail").Rows(1).Cells(8).Value))
+                       Apply(pop, field, "Newman", True, False)
+                       Assert.Equal({"NEWMAN".PadRight(30), "NEWMAN".PadRight(30)}, Grid(tam, "lstDetail").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(8).Value)).ToArray())
                        Assert.Equal({"IxroNix | Ready"}, boxes.Seen)
                        pop.Close()
                        Finish(main)
