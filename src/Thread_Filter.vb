@@ -190,7 +190,6 @@ Public Class Thread_Filter
             MyMain.Cursor = Cursors.WaitCursor
 
             Dim TmpList As New List(Of String)
-            Dim oldStrValue As String = ""
             Dim strValue As String = ""
             Dim CounterItem As Integer
             Dim NewItem As ToolStripButton
@@ -210,7 +209,6 @@ Public Class Thread_Filter
                         strValue = MyRow.Cells(ChosenColumn.Name).Value.ToString()
                         If Not TmpList.Contains(strValue) Then ' Mono's sort may leave equal values apart.
                             TmpList.Add(strValue)
-                            oldStrValue = strValue
                         End If
                     End If
                 Next
