@@ -1148,6 +1148,8 @@ Nauvadis:
                 My.Settings.GridColor = .Color
 
                 For Each MyMDIForm As Form In Me.MdiChildren
+                    If TypeOf MyMDIForm Is f_TamaShow13 Then DirectCast(MyMDIForm, f_TamaShow13).GridColor = .Color
+                    If TypeOf MyMDIForm Is f_TamaShow14 Then DirectCast(MyMDIForm, f_TamaShow14).GridColor = .Color
                     MyFunctions.PaintMDIGrid(MyMDIForm, My.Settings.GridColor)
                 Next
 

@@ -295,6 +295,8 @@ Public Class RecordWindowTests
                        AnswerColor(main, Color.Gold, main.tsbtnColorDlg)
                        Assert.Equal(Color.Gold, My.Settings.GridColor)
                        Assert.Equal(Color.Gold, det.GridColor)
+                       Raise(w, "OnActivated", EventArgs.Empty)
+                       Assert.Equal(Color.Gold, det.GridColor)
                        AnswerColor(main, Color.Plum, main.tsbtnChangeGridColorSingle)
                        Assert.Equal(Color.Plum, CType(w, f_TamaShow14).GridColor)
                        Assert.Equal(Color.Plum, Grid(w, "lstHeader").GridColor)
