@@ -2307,11 +2307,11 @@ Module MyFunctions
             DebetCell = dgv.SelectedCells(0)
             DebetCell.Selected = False
 
-            ' Needs at least two rows. A "+" or "-" in row 1, cell 9 means amounts sit in column
-            ' 10 of an f_TamaShow13 form; otherwise they sit in column 12 of an f_TamaShow14 form.
+            ' A "+" or "-" in row 0, cell 9 means amounts sit in column 10 of an f_TamaShow13
+            ' form; otherwise they sit in column 12 of an f_TamaShow14 form.
             ' NormalBehaviour is off while this code changes the selection and is switched back on
             ' at the end.
-            Select Case dgv.Rows(1).Cells(9).Value.ToString
+            Select Case dgv.Rows(0).Cells(9).Value.ToString
                 Case "+", "-"
                     MyColumnIndex = 10
                     CType(dgv.FindForm, f_TamaShow13).NormalBehaviour = False

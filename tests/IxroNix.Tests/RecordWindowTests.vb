@@ -335,4 +335,25 @@ Public Class RecordWindowTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub J12_OneCellInAOneRowWindowSumsItsColumn()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim main = Ui.StartMain(Ui.TempFile("b.txt", RecordData.File13("B", "123456789012", Detail13("A", "4111111111111111", "SMITH", "+", 500))),
+                                               Ui.TempFile("m.txt", RecordData.File14("M", "123456789012", Detail14("A", "4111111111111111", "SMITH", "-", 700))))
+                       For Each w In main.TAMForms
+                           w.Show()
+                           Activate(w)
+                           Grid(w, "lstDetail").ClearSelection()
+                           Grid(w, "lstDetail").Rows(0).Cells(If(TypeOf w Is f_TamaShow13, 10, 12)).Selected = True
+                           main.tsbtnSumUpValues.PerformClick()
+                       Next
+                       Assert.Equal(2, boxes.Seen.Count)
+                       Assert.EndsWith(String.Format(": {0:F}", 5), boxes.Seen(0))
+                       Assert.EndsWith(String.Format("(+: {0:F} / -: {1:F})", 0, 7), boxes.Seen(1))
+                   End Using
+                   Finish()
+               End Sub)
+    End Sub
+
 End Class
