@@ -512,13 +512,13 @@ Module MyFunctions
             'Construct DetailFile
             cnt = DetailGrid.Rows(0).Cells.Count - 1
 
-            ' Only visible columns are joined, back to back and without separators. Hidden columns
-            ' drop out of the record. The column count comes from row 0, so at least one detail
-            ' row is needed.
+            ' The columns are joined back to back and without separators. Only columns 47 to 56
+            ' of a 600-character 1.3 file, which its window hides for the version, stay out of the
+            ' record. The column count comes from row 0, so at least one detail row is needed.
             For Each MyRow In DetailGrid.Rows
                 If UseOnlySelected Or MyRow.Visible Then
                     For indexi = 1 To cnt
-                        If DetailGrid.Columns(indexi).Visible Then
+                        If DetailGrid.Columns(indexi).Visible Or frm.Name <> "f_TamaShow13" Or FileContentlength <> 600 Or indexi < 47 Or indexi > 56 Then
                             MyStringBuilder.Append(MyRow.Cells(indexi).Value.ToString)
                         End If
                     Next indexi

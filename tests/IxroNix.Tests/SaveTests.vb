@@ -132,6 +132,31 @@ Public Class SaveTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub RecordFileSavedAfterHidingEmptyColumnsIsTheSame()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
+                       Dim main = Ui.StartMain(Ui.TempFile("m.txt", File14("M", "123456789012", Detail14("A", "4111111111111111", "SMITH", "+", 1))),
+                                               Ui.TempFile("b.txt", File13("B", "123456789012", Detail13("A", "4111111111111111", "SMITH", "+", 1))),
+                                               RecordWindowTests.File13("E"))
+                       For Each tam In main.TAMForms
+                           tam.Show()
+                           Activate(tam)
+                           Dim texts As New List(Of String)
+                           For Each hide In {False, True}
+                               If hide Then main.tsmHideShow.PerformClick()
+                               Dim dir = Folder()
+                               main.tsmTamara.PerformClick()
+                               Ui.Pump()
+                               texts.Add(IO.File.ReadAllText(IO.Directory.GetFiles(dir).Single()))
+                           Next
+                           Assert.Equal(texts(0), texts(1))
+                       Next
+                       Finish(main)
+                   End Using
+               End Sub)
+    End Sub
+
     <Theory>
     <InlineData(","c)>
     <InlineData(";"c)>
