@@ -443,17 +443,14 @@ FineOK:
 
     Private Sub btnReverseSign_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnReverseSign.Click
         Dim ByPassKey As Integer = 0
-        ' Needs at least ten entries in lstFieldNames. This line is outside the Try, so fewer
-        ' entries throw unhandled.
-        Dim CName As String = lstFieldNames.Items(9).ToString
-        Dim ReferenceString As String = " (+/-"
+        Dim CName As String = MyGrid.Columns(9).HeaderText
+        Dim ReferenceString As String = "+/-"
         Dim CharSign As String
         Me.Cursor = Cursors.WaitCursor
         Application.DoEvents()
         Me.Enabled = False
         Try
-            ' Entries read tooltip & " (" & header & ")", so this start means the tenth column has
-            ' an empty tooltip and a "+/-" header. The sign then sits in column 9, otherwise in
+            ' A "+/-" header on the tenth column means the sign sits in column 9, otherwise in
             ' column 11.
             If CName.StartsWith(ReferenceString) Then
                 ByPassKey = 9

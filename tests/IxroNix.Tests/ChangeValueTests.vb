@@ -114,8 +114,9 @@ Public Class ChangeValueTests
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main = Start14("M")
-                       Call New c_ReadFiles().ReadFile_Step_2(Ui.TempFile("b.txt", File13("B", "123456789012", Detail13("A", "4111111111111111", "SMITH", "+", 1),
-                                                                                    Detail13("A", "4222222222222222", "MILLER", "-", 2))), True)
+                       ' Expiry and ticket prefix blank in every row: hidden as empty columns below.
+                       Call New c_ReadFiles().ReadFile_Step_2(Ui.TempFile("b.txt", File13("B", "123456789012", Put(600, 0, "DA4111111111111111", 28, "0123456789" & "20240110" & "SMITH".PadRight(30) & "+1"),
+                                                                                    Put(600, 0, "DA4222222222222222", 28, "0123456789" & "20240110" & "MILLER".PadRight(30) & "-2"))), True)
                        Dim t14 = main.TAMForms(0), t13 = main.TAMForms(1)
                        Dim pop = OpenDialog(main, t14)
                        pop.btnAutoGenerate.PerformClick()
@@ -127,6 +128,8 @@ Public Class ChangeValueTests
                        Assert.Equal({"-", "+"}, rows14.Select(Function(r) CStr(r.Cells(11).Value)).ToArray())
                        Assert.Contains(boxes.Seen, Function(s) s.Contains("transaction serial number"))
                        pop.btnESC.PerformClick()
+                       Activate(t13)
+                       main.tsmHideShow.PerformClick()
                        pop = OpenDialog(main, t13)
                        pop.btnAutoGenerate.PerformClick()
                        pop.btnReverseSign.PerformClick()
