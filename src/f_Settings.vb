@@ -121,8 +121,7 @@ Public Class f_Settings
                 End If
             Next
         Next
-        ' DeleteSubKeyTree throws when this key is absent.
-        Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree("*\shell\BravoVel Tamara Viewer")
+        Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree("*\shell\BravoVel Tamara Viewer", False)
     End Sub
 
     Private Sub tsbtnShowCurrent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnShowCurrent.Click

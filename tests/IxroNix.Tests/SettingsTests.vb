@@ -87,6 +87,7 @@ Public Class SettingsTests
                        End Try
                        Assert.Empty(root.GetSubKeyNames().Where(Function(k) exts.Any(Function(x) String.Compare(k, "." & x, True) = 0)))
                        Assert.Null(root.OpenSubKey("*\shell\BravoVel Tamara Viewer"))
+                       f.tsbtnDisconnect.PerformClick() ' nothing is connected now
                        f.tsbtnShowCurrent.PerformClick()
                        Assert.Equal("", f.txtInfo.Text)
                        main.Close() : main.Dispose()
