@@ -71,6 +71,9 @@ Public Class f_TamaChangePop
         Dim ServiceDescSize As Integer
         Dim CompleteChain As StringBuilder
 
+        ' Mono raises Activated after the click (inside DoEvents) or not at all, so the refill for a
+        ' window brought to the front since is done here first.
+        If MyForm IsNot Application.OpenForms("f_Main").ActiveMdiChild Then f_TamaChangePop_Activated(Me, e)
         If lstFieldNames.SelectedIndex = -1 Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         ' Lets the wait cursor appear before the form is disabled and the loop runs.
@@ -272,6 +275,8 @@ FineOK:
         Dim LineNumber As Integer
         Dim GridRow As DataGridViewRow
         Dim MyCompleteString As New StringBuilder(32)
+        ' Mono: as in btnOK_Click.
+        If MyForm IsNot Application.OpenForms("f_Main").ActiveMdiChild Then f_TamaChangePop_Activated(Me, e)
         ' Answering No leaves every row unchanged.
         If MsgBox(My.Resources.MsgTransNoChangesAll, MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
         Me.Cursor = Cursors.WaitCursor

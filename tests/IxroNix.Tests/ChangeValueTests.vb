@@ -144,4 +144,28 @@ Public Class ChangeValueTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ButtonsActOnTheWindowBroughtToTheFrontSinceTheDialogWasFilled()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim main = Start14("M")
+                       Call New c_ReadFiles().ReadFile_Step_2(Ui.TempFile("b.txt", File13("B", "123456789012", Detail13("A", "4111111111111111", "SMITH", "+", 1))), True)
+                       Dim t14 = main.TAMForms(0), t13 = main.TAMForms(1)
+                       Dim pop = OpenDialog(main, t14)
+                       pop.lstFieldNames.SelectedIndex = 8
+                       ' Mono raises the dialog's Activated after a button's click or not at all: none is delivered here.
+                       Activate(t13)
+                       pop.btnOK.PerformClick()
+                       pop.btnAutoGenerate.PerformClick()
+                       Ui.Pump()
+                       Assert.Equal(-1, pop.lstFieldNames.SelectedIndex)
+                       Assert.Single(boxes.Seen)
+                       Assert.StartsWith("TAMARASERIAL", CStr(Grid(t13, "lstDetail").Rows(0).Cells("TransactionCode").Value))
+                       Assert.DoesNotContain("TAMARASERIAL", CStr(Grid(t14, "lstDetail").Rows(0).Cells(9).Value))
+                       pop.Close()
+                       Finish(main)
+                   End Using
+               End Sub)
+    End Sub
+
 End Class
