@@ -112,7 +112,8 @@ Public Class f_Main
 
             Case Keys.F3
 
-                ListForm.BringToFront()
+                ListForm.Activate() ' Mono: BringToFront activates no MDI child, and the list's Activated comes only after a Deactivate.
+                EnableItems(False)
 
             Case Keys.F4
 
@@ -234,7 +235,8 @@ Public Class f_Main
 
             Case ListForm.Text
 
-                ListForm.BringToFront()
+                ListForm.Activate() ' Mono: BringToFront activates no MDI child, and the list's Activated comes only after a Deactivate.
+                EnableItems(False)
 
             Case Else
 

@@ -57,6 +57,30 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub J4_TheListInFrontOffersItsButtonsAndNoRecordWindowItems()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim main = StartWithTwo(boxes)
+                       Dim items = main.tsMain.Items
+                       Dim nonPublic = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+                       ' the start leaves the list in front; F3, the window menu and a click into it bring it back
+                       For Each bring As Action In {Sub() Ui.Pump(),
+                                                    Sub() GetType(Form).GetMethod("OnKeyDown", nonPublic).Invoke(main, {New KeyEventArgs(Keys.F3)}),
+                                                    Sub() main.tsbtnWindows.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = main.ListForm.Text).PerformClick(),
+                                                    Sub() GetType(Control).GetMethod("OnMouseDown", nonPublic).Invoke(main.ListForm.dgvLogicalFiles, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})}
+                           bring()
+                           Ui.Pump()
+                           Assert.Equal({False, True, False}, {items.ContainsKey("tsMenuCheck"), items.ContainsKey("tsbtnRead"), main.tsSelection.Visible})
+                           MyFunctions.BringTAMToFront(main.TAMForms(0).Text)
+                           Assert.NotNull(items("tsbtnColor"))
+                       Next
+                       Assert.Empty(boxes.Seen)
+                       ReadTests.Finish(main)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub J5_DeleteRemovesTheSelectedLogicalFileAndHidesItsWindow()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
