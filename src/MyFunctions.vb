@@ -211,7 +211,6 @@ Module MyFunctions
                 If TAMForm.Text = FormText Then
                     TAMForm.BringToFront()
                     TAMForm.Activate()
-                    EnableItems(True) ' Mono raises no Activated for a window that took the focus as it came to the front.
                     Exit For
 
                 End If

@@ -418,7 +418,6 @@ Public Class c_ReadFiles
 
   Private Sub DesignFinish(ByVal ShowAndMaximize As Boolean)
     ListForm.Activate()
-    MyFunctions.EnableItems(False) ' Mono raises Activated only after a Deactivate, which the list misses when a record window is brought to the front before its activation.
     MyFunctions.StatusLabelMDI(ListForm).Text = "Design..."
     Application.DoEvents()
 

@@ -273,7 +273,6 @@ Public Class f_FilesList
     ''' </summary>
     Private Sub dgvLogicalFiles_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgvLogicalFiles.MouseDown
         MousePressed = True
-        EnableItems(False) ' Mono raises no Activated for a click into the list (see c_ReadFiles.DesignFinish).
     End Sub
 
     Private Sub dgvLogicalFiles_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgvLogicalFiles.MouseUp

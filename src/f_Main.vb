@@ -86,7 +86,19 @@ Public Class f_Main
         tsComboEncoding.Enabled = My.Settings.Administrator
 
         Me.Tag = ""
+        AddHandler Application.Idle, AddressOf FollowActiveChild
 
+    End Sub
+
+    ''' <summary>
+    ''' tsMain holds the list's buttons while the list is in front and tsSelection while a record
+    ''' window is. Mono raises neither the child's Activated nor MdiChildActivate on several routes
+    ''' to the front (a click into a window, its title bar or status strip, a window closed in front
+    ''' of it), so the toolbar follows the active child here whenever the program is idle.
+    ''' </summary>
+    Private Sub FollowActiveChild(ByVal sender As Object, ByVal e As EventArgs)
+        If ActiveMdiChild Is ListForm And Not tsMain.Items.ContainsKey("tsbtnRead") Then EnableItems(False)
+        If TAMForms.Contains(ActiveMdiChild) And Not tsMain.Items.ContainsKey("tsbtnColor") Then EnableItems(True)
     End Sub
 
     ''' <summary>
@@ -112,8 +124,7 @@ Public Class f_Main
 
             Case Keys.F3
 
-                ListForm.Activate() ' Mono: BringToFront activates no MDI child, and the list's Activated comes only after a Deactivate.
-                EnableItems(False)
+                ListForm.Activate() ' Mono: BringToFront activates no MDI child.
 
             Case Keys.F4
 
@@ -235,8 +246,7 @@ Public Class f_Main
 
             Case ListForm.Text
 
-                ListForm.Activate() ' Mono: BringToFront activates no MDI child, and the list's Activated comes only after a Deactivate.
-                EnableItems(False)
+                ListForm.Activate() ' Mono: BringToFront activates no MDI child.
 
             Case Else
 

@@ -44,11 +44,15 @@ Public Module Ui
         Loop
     End Sub
 
-    ''' <summary>Lets the program's events, timers and threads run for a while.</summary>
+    ''' <summary>
+    ''' Lets the program's events, timers and threads run for a while, and raises Application.Idle
+    ''' after each round as the program's message loop does once its queue is empty.
+    ''' </summary>
     Public Sub Pump(Optional ByVal ms As Integer = 300)
         Dim until As Date = Now.AddMilliseconds(ms)
         Do
             Application.DoEvents()
+            Application.RaiseIdle(EventArgs.Empty)
             Thread.Sleep(5)
         Loop While Now < until
     End Sub

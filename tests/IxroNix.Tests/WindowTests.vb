@@ -63,16 +63,27 @@ Public Class WindowTests
                        Dim main = StartWithTwo(boxes)
                        Dim items = main.tsMain.Items
                        Dim nonPublic = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-                       ' the start leaves the list in front; F3, the window menu and a click into it bring it back
-                       For Each bring As Action In {Sub() Ui.Pump(),
-                                                    Sub() GetType(Form).GetMethod("OnKeyDown", nonPublic).Invoke(main, {New KeyEventArgs(Keys.F3)}),
+                       Dim second = main.TAMForms(1)
+                       Dim listInFront = Sub() Assert.Equal({False, True, False}, {items.ContainsKey("tsMenuCheck"), items.ContainsKey("tsbtnRead"), main.tsSelection.Visible})
+                       ' a click: the window manager gives the focus first, and Mono's activation then raises no Activated
+                       Dim click = Sub(f As Form)
+                                       main.ActiveControl = f
+                                       f.Activate()
+                                   End Sub
+                       ' the start leaves the list in front; Return on the second row opens its window for the first time
+                       listInFront()
+                       SelectOnly(main, 1)
+                       GetType(Form).GetMethod("OnKeyDown", nonPublic).Invoke(main, {New KeyEventArgs(Keys.Enter)})
+                       ' F3, the window menu and a click into the list bring it back, a click into the window brings that
+                       For Each bring As Action In {Sub() GetType(Form).GetMethod("OnKeyDown", nonPublic).Invoke(main, {New KeyEventArgs(Keys.F3)}),
                                                     Sub() main.tsbtnWindows.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = main.ListForm.Text).PerformClick(),
-                                                    Sub() GetType(Control).GetMethod("OnMouseDown", nonPublic).Invoke(main.ListForm.dgvLogicalFiles, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})}
+                                                    Sub() click(main.ListForm)}
                            bring()
                            Ui.Pump()
-                           Assert.Equal({False, True, False}, {items.ContainsKey("tsMenuCheck"), items.ContainsKey("tsbtnRead"), main.tsSelection.Visible})
-                           MyFunctions.BringTAMToFront(main.TAMForms(0).Text)
-                           Assert.NotNull(items("tsbtnColor"))
+                           listInFront()
+                           click(second)
+                           Ui.Pump()
+                           Assert.Equal({True, False}, {items.ContainsKey("tsbtnColor"), items.ContainsKey("tsbtnRead")})
                        Next
                        Assert.Empty(boxes.Seen)
                        ReadTests.Finish(main)
