@@ -71,8 +71,9 @@ Public Class f_TamaChangePop
         Dim ServiceDescSize As Integer
         Dim CompleteChain As StringBuilder
 
-        ' Mono raises Activated after the click (inside DoEvents) or not at all, so the refill for a
-        ' window brought to the front since is done here first.
+        ' Mono raises Activated after the click or not at all: a pending one runs in DoEvents first,
+        ' and the refill for a window brought to the front since is done here.
+        Application.DoEvents()
         If MyForm IsNot Application.OpenForms("f_Main").ActiveMdiChild Then f_TamaChangePop_Activated(Me, e)
         If lstFieldNames.SelectedIndex = -1 Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
@@ -447,6 +448,8 @@ FineOK:
     End Class
 
     Private Sub btnReverseSign_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnReverseSign.Click
+        ' Mono: as in btnOK_Click, before the sign column is read from the grid.
+        If MyForm IsNot Application.OpenForms("f_Main").ActiveMdiChild Then f_TamaChangePop_Activated(Me, e)
         Dim ByPassKey As Integer = 0
         Dim CName As String = MyGrid.Columns(9).HeaderText
         Dim ReferenceString As String = "+/-"

@@ -159,9 +159,20 @@ Public Class ChangeValueTests
                        pop.btnAutoGenerate.PerformClick()
                        Ui.Pump()
                        Assert.Equal(-1, pop.lstFieldNames.SelectedIndex)
-                       Assert.Single(boxes.Seen)
                        Assert.StartsWith("TAMARASERIAL", CStr(Grid(t13, "lstDetail").Rows(0).Cells("TransactionCode").Value))
                        Assert.DoesNotContain("TAMARASERIAL", CStr(Grid(t14, "lstDetail").Rows(0).Cells(9).Value))
+                       Activate(t14)
+                       pop.btnReverseSign.PerformClick()
+                       Ui.Pump()
+                       Assert.Equal({"-", "+", "+"}, {CStr(Grid(t14, "lstDetail").Rows(0).Cells(11).Value), CStr(Grid(t14, "lstDetail").Rows(1).Cells(11).Value), CStr(Grid(t13, "lstDetail").Rows(0).Cells(9).Value)})
+                       ' a click into the dialog's own window, then OK: Mono's Activated comes late, with the click
+                       pop.lstFieldNames.SelectedIndex = 8
+                       pop.BeginInvoke(Sub() GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(pop, {EventArgs.Empty}))
+                       pop.btnOK.PerformClick()
+                       Ui.Pump()
+                       Assert.Equal(-1, pop.lstFieldNames.SelectedIndex)
+                       Assert.NotEmpty(pop.lstFieldNames.Items)
+                       Assert.Equal(2, boxes.Seen.Count)
                        pop.Close()
                        Finish(main)
                    End Using
