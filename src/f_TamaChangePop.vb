@@ -41,6 +41,14 @@ Public Class f_TamaChangePop
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Mono raises Activated after a button's click (inside DoEvents) or not at all, so a button
+    ''' first does the activation's refill when a window was brought to the front since.
+    ''' </summary>
+    Private Sub RefillForWindowInFront()
+        If MyForm IsNot Application.OpenForms("f_Main").ActiveMdiChild Then f_TamaChangePop_Activated(Me, EventArgs.Empty)
+    End Sub
+
     Private Sub f_TamaChangePop_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
             ' Every close, including btnESC's Me.Close, is cancelled and handed to CloseFormFake,
@@ -71,10 +79,9 @@ Public Class f_TamaChangePop
         Dim ServiceDescSize As Integer
         Dim CompleteChain As StringBuilder
 
-        ' Mono raises Activated after the click or not at all: a pending one runs in DoEvents first,
-        ' and the refill for a window brought to the front since is done here.
+        ' A pending activation (see RefillForWindowInFront) runs in DoEvents first.
         Application.DoEvents()
-        If MyForm IsNot Application.OpenForms("f_Main").ActiveMdiChild Then f_TamaChangePop_Activated(Me, e)
+        RefillForWindowInFront()
         If lstFieldNames.SelectedIndex = -1 Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         ' Lets the wait cursor appear before the form is disabled and the loop runs.
@@ -276,8 +283,7 @@ FineOK:
         Dim LineNumber As Integer
         Dim GridRow As DataGridViewRow
         Dim MyCompleteString As New StringBuilder(32)
-        ' Mono: as in btnOK_Click.
-        If MyForm IsNot Application.OpenForms("f_Main").ActiveMdiChild Then f_TamaChangePop_Activated(Me, e)
+        RefillForWindowInFront()
         ' Answering No leaves every row unchanged.
         If MsgBox(My.Resources.MsgTransNoChangesAll, MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
@@ -448,8 +454,7 @@ FineOK:
     End Class
 
     Private Sub btnReverseSign_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnReverseSign.Click
-        ' Mono: as in btnOK_Click, before the sign column is read from the grid.
-        If MyForm IsNot Application.OpenForms("f_Main").ActiveMdiChild Then f_TamaChangePop_Activated(Me, e)
+        RefillForWindowInFront() ' before the sign column is read from the grid
         Dim ByPassKey As Integer = 0
         Dim CName As String = MyGrid.Columns(9).HeaderText
         Dim ReferenceString As String = "+/-"

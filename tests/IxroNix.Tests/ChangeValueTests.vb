@@ -10,10 +10,14 @@ Public Class ChangeValueTests
         Ui.Pump()
         Dim pop = CType(GetType(f_Main).GetField("ChangeForm", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(main), f_TamaChangePop)
         ' Without a window manager Mono activates no top-level form: the test delivers the activation.
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(pop, {EventArgs.Empty})
+        RaiseActivated(pop)
         Ui.Pump()
         Return pop
     End Function
+
+    Private Shared Sub RaiseActivated(ByVal pop As f_TamaChangePop)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(pop, {EventArgs.Empty})
+    End Sub
 
     Private Shared Sub Apply(ByVal pop As f_TamaChangePop, ByVal field As Integer, ByVal value As String,
                              ByVal overwrite As Boolean, ByVal onlyVisible As Boolean)
@@ -167,7 +171,7 @@ Public Class ChangeValueTests
                        Assert.Equal({"-", "+", "+"}, {CStr(Grid(t14, "lstDetail").Rows(0).Cells(11).Value), CStr(Grid(t14, "lstDetail").Rows(1).Cells(11).Value), CStr(Grid(t13, "lstDetail").Rows(0).Cells(9).Value)})
                        ' a click into the dialog's own window, then OK: Mono's Activated comes late, with the click
                        pop.lstFieldNames.SelectedIndex = 8
-                       pop.BeginInvoke(Sub() GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(pop, {EventArgs.Empty}))
+                       pop.BeginInvoke(Sub() RaiseActivated(pop))
                        pop.btnOK.PerformClick()
                        Ui.Pump()
                        Assert.Equal(-1, pop.lstFieldNames.SelectedIndex)

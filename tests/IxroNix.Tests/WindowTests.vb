@@ -64,13 +64,13 @@ Public Class WindowTests
                        Dim items = main.tsMain.Items
                        Dim nonPublic = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
                        Dim second = main.TAMForms(1)
+                       ' neither toolbar that is merged into tsMain shows a row of its own
                        Dim listInFront = Sub() Assert.Equal({False, True, False, False}, {items.ContainsKey("tsMenuCheck"), items.ContainsKey("tsbtnRead"), main.tsSelection.Visible, main.tsFilesList.Visible})
                        ' a click: the window manager gives the focus first, and Mono's activation then raises no Activated
                        Dim click = Sub(f As Form)
                                        main.ActiveControl = f
                                        f.Activate()
                                    End Sub
-                       ' neither toolbar that is merged into tsMain shows a row of its own
                        ' the start leaves the list in front; Return on the second row opens its window for the first time
                        listInFront()
                        SelectOnly(main, 1)
