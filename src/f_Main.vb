@@ -17,6 +17,8 @@ Public Class f_Main
     Private MyLine As String = ""
     Private MyCell As DataGridViewCell
     Public TAMForms As New List(Of Form)
+    ''' <summary>The record window whose colour, row choice and correction mode tsSelection holds.</summary>
+    Private LastRecordWindow As Object
 
     ''' <summary>
     ''' The stored UI culture is applied before InitializeComponent so the designer resources load
@@ -94,11 +96,17 @@ Public Class f_Main
     ''' tsMain holds the list's buttons while the list is in front and tsSelection while a record
     ''' window is. Mono raises neither the child's Activated nor MdiChildActivate on several routes
     ''' to the front (a click into a window, its title bar or status strip, a window closed in front
-    ''' of it), so the toolbar follows the active child here whenever the program is idle.
+    ''' of it), so the toolbar follows the active child here whenever the program is idle. Each record
+    ''' window keeps its own colour, row choice and correction mode: when another record window comes
+    ''' to the front, the one left last stores them from tsSelection and the new one loads its own.
     ''' </summary>
     Private Sub FollowActiveChild(ByVal sender As Object, ByVal e As EventArgs)
         If ActiveMdiChild Is ListForm And Not tsMain.Items.ContainsKey("tsbtnRead") Then EnableItems(False)
         If TAMForms.Contains(ActiveMdiChild) And Not tsMain.Items.ContainsKey("tsbtnColor") Then EnableItems(True)
+        If Not TAMForms.Contains(ActiveMdiChild) Or ActiveMdiChild Is LastRecordWindow Then Exit Sub
+        If LastRecordWindow IsNot Nothing Then LastRecordWindow.SelectedColor = ColorSelection : LastRecordWindow.SelectedRowShow = RowSelection : LastRecordWindow.CorrectionStatus = CorrectionSelection
+        LastRecordWindow = ActiveMdiChild
+        ColorSelection = LastRecordWindow.SelectedColor : RowSelection = LastRecordWindow.SelectedRowShow : CorrectionSelection = LastRecordWindow.CorrectionStatus
     End Sub
 
     ''' <summary>

@@ -97,38 +97,9 @@ Partial Public Class f_TamaShow13
     Private Sub f_TamaShow13_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         EnableItems(True)
 
-        ' Each window keeps its own colour, row filter and correction mode, pushing them into the
-        ' shared selection when it becomes active.
-        If SelectedColor <> ColorSelection Then
-            ColorSelection = SelectedColor
-        End If
-
-        If SelectedRowShow <> RowSelection Then
-            RowSelection = SelectedRowShow
-        End If
-
-        If CorrectionStatus <> CorrectionSelection Then
-            CorrectionSelection = CorrectionStatus
-        End If
-
+        ' f_Main.FollowActiveChild loads this window's colour, row filter and correction mode into
+        ' the shared selection.
         PaintMDIGrid(Me, GridColor)
-    End Sub
-
-    Private Sub f_TamaShow13_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
-        ' Mono raises Deactivate after the next window's Activated, when tsSelection is no longer merged.
-        If ToolStripManager.FindToolStrip("tsMain").Items("tsbtnColor") Is Nothing Then Exit Sub
-        ' Reads back whatever was changed in the shared selection while this window was active.
-        If ColorSelection <> SelectedColor Then
-            SelectedColor = ColorSelection
-        End If
-
-        If RowSelection <> SelectedRowShow Then
-            SelectedRowShow = RowSelection
-        End If
-
-        If CorrectionSelection <> CorrectionStatus Then
-            CorrectionStatus = CorrectionSelection
-        End If
     End Sub
 
     Private Sub f_TamaShow13_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -33,41 +33,12 @@ Public Class f_TamaShow14
     End Sub
 
     ''' <summary>
-    ''' Copies this window's own colour, row and correction choices into the shared settings, so
-    ''' those settings always follow the active window.
+    ''' f_Main.FollowActiveChild loads this window's own colour, row and correction choices into the
+    ''' shared settings, so those settings always follow the active window.
     ''' </summary>
     Private Sub f_TamaShow14_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         MyFunctions.EnableItems(True)
-        If SelectedColor <> ColorSelection Then
-            ColorSelection = SelectedColor
-        End If
-        If SelectedRowShow <> RowSelection Then
-            RowSelection = SelectedRowShow
-        End If
-
-
-        If CorrectionStatus <> CorrectionSelection Then
-            CorrectionSelection = CorrectionStatus
-        End If
         PaintMDIGrid(Me, GridColor)
-    End Sub
-
-    ''' <summary>
-    ''' Writes the shared settings back, so changes made while this window was active are kept for
-    ''' the next activation.
-    ''' </summary>
-    Private Sub f_TamaShow14_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
-        ' Mono raises Deactivate after the next window's Activated, when tsSelection is no longer merged.
-        If ToolStripManager.FindToolStrip("tsMain").Items("tsbtnColor") Is Nothing Then Exit Sub
-        If ColorSelection <> SelectedColor Then
-            SelectedColor = ColorSelection
-        End If
-        If RowSelection <> SelectedRowShow Then
-            SelectedRowShow = RowSelection
-        End If
-        If CorrectionSelection <> CorrectionStatus Then
-            CorrectionStatus = CorrectionSelection
-        End If
     End Sub
 
     Private Sub f_TamaShow14_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

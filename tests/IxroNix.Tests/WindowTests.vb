@@ -93,6 +93,53 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub J9_EachRecordWindowKeepsItsOwnMarkColourShowChoiceAndCorrectionMode()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim main = StartWithTwo(boxes)
+                       Dim nonPublic = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+                       Dim first = main.TAMForms(0), second = main.TAMForms(1)
+                       SelectOnly(main, 1)
+                       MyFunctions.ShowForms(main.ListForm)
+                       ' a click into a window, the window menu, and F3 to the list and then a click
+                       Dim click = Sub(f As Form)
+                                       main.ActiveControl = f
+                                       f.Activate()
+                                   End Sub
+                       Dim routes As Action(Of Form)() = {click, Sub(f) main.tsbtnWindows.DropDownItems(f.Text).PerformClick(),
+                                                         Sub(f)
+                                                             GetType(Form).GetMethod("OnKeyDown", nonPublic).Invoke(main, {New KeyEventArgs(Keys.F3)})
+                                                             Ui.Pump()
+                                                             click(f)
+                                                         End Sub}
+                       ' the first window: a row marked blue, only marked rows shown, corrections disabled
+                       click(first)
+                       Ui.Pump()
+                       Dim det = ReadTests.Detail(first)
+                       GetType(DataGridView).GetMethod("OnCellClick", nonPublic).Invoke(det, {New DataGridViewCellEventArgs(0, 1)})
+                       main.tsBlue.PerformClick()
+                       main.tsbtnShowSelectionToggle.SelectedIndex = 1
+                       main.tsbtnDisableCorrections.PerformClick()
+                       Ui.Pump()
+                       Dim holds = Sub(w As Form, color As Color, show As Integer, corrections As Boolean, rows As Integer)
+                                       Assert.Same(w, main.ActiveMdiChild)
+                                       Assert.Equal(New Object() {color, show, corrections, rows}, New Object() {MyFunctions.ColorSelection, MyFunctions.RowSelection, MyFunctions.CorrectionSelection, ReadTests.Detail(w).Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Visible)})
+                                   End Sub
+                       For Each bring In routes
+                           bring(second)
+                           Ui.Pump()
+                           holds(second, Color.Chartreuse, 0, True, 1)
+                           bring(first)
+                           Ui.Pump()
+                           holds(first, Color.PowderBlue, 1, False, 1)
+                       Next
+                       Assert.Empty(boxes.Seen)
+                       ReadTests.Finish(main)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub J5_DeleteRemovesTheSelectedLogicalFileAndHidesItsWindow()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
