@@ -12,6 +12,12 @@ Public Class WindowTests
         main.ListForm.dgvLogicalFiles.Rows(row).Selected = True
     End Sub
 
+    ''' <summary>A click into a window: the window manager gives the focus first, and Mono's activation then raises no Activated.</summary>
+    Private Shared Sub ClickInto(ByVal main As f_Main, ByVal f As Form)
+        main.ActiveControl = f
+        f.Activate()
+    End Sub
+
     <Fact>
     Public Sub J4_ListRowsOpenWindowsThatAreSwitchedHiddenAndTiled()
         Ui.Run(Sub()
@@ -66,11 +72,7 @@ Public Class WindowTests
                        Dim second = main.TAMForms(1)
                        ' neither toolbar that is merged into tsMain shows a row of its own
                        Dim listInFront = Sub() Assert.Equal({False, True, False, False}, {items.ContainsKey("tsMenuCheck"), items.ContainsKey("tsbtnRead"), main.tsSelection.Visible, main.tsFilesList.Visible})
-                       ' a click: the window manager gives the focus first, and Mono's activation then raises no Activated
-                       Dim click = Sub(f As Form)
-                                       main.ActiveControl = f
-                                       f.Activate()
-                                   End Sub
+                       Dim click = Sub(f As Form) ClickInto(main, f)
                        ' the start leaves the list in front; Return on the second row opens its window for the first time
                        listInFront()
                        SelectOnly(main, 1)
@@ -102,10 +104,7 @@ Public Class WindowTests
                        SelectOnly(main, 1)
                        MyFunctions.ShowForms(main.ListForm)
                        ' a click into a window, the window menu, and F3 to the list and then a click
-                       Dim click = Sub(f As Form)
-                                       main.ActiveControl = f
-                                       f.Activate()
-                                   End Sub
+                       Dim click = Sub(f As Form) ClickInto(main, f)
                        Dim routes As Action(Of Form)() = {click, Sub(f) main.tsbtnWindows.DropDownItems(f.Text).PerformClick(),
                                                          Sub(f)
                                                              GetType(Form).GetMethod("OnKeyDown", nonPublic).Invoke(main, {New KeyEventArgs(Keys.F3)})
