@@ -18,6 +18,11 @@ Public Class WindowTests
         f.Activate()
     End Sub
 
+    ''' <summary>A key pressed in the main window (KeyPreview is on).</summary>
+    Private Shared Sub Press(ByVal main As f_Main, ByVal key As Keys)
+        GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main, {New KeyEventArgs(key)})
+    End Sub
+
     <Fact>
     Public Sub J4_ListRowsOpenWindowsThatAreSwitchedHiddenAndTiled()
         Ui.Run(Sub()
@@ -44,7 +49,7 @@ Public Class WindowTests
                        Assert.Same(second, main.ActiveMdiChild)
                        Assert.NotNull(ToolStripManager.FindToolStrip("tsMain").Items("tsbtnColor"))
                        ' F4 hides the active record window and its menu entry
-                       GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main, {New KeyEventArgs(Keys.F4)})
+                       Press(main, Keys.F4)
                        Ui.Pump()
                        Assert.False(second.Visible)
                        Assert.False(main.tsbtnWindows.DropDownItems(second.Text).Available)
@@ -68,23 +73,21 @@ Public Class WindowTests
                    Using boxes As New DialogAnswerer
                        Dim main = StartWithTwo(boxes)
                        Dim items = main.tsMain.Items
-                       Dim nonPublic = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
                        Dim second = main.TAMForms(1)
                        ' neither toolbar that is merged into tsMain shows a row of its own
                        Dim listInFront = Sub() Assert.Equal({False, True, False, False}, {items.ContainsKey("tsMenuCheck"), items.ContainsKey("tsbtnRead"), main.tsSelection.Visible, main.tsFilesList.Visible})
-                       Dim click = Sub(f As Form) ClickInto(main, f)
                        ' the start leaves the list in front; Return on the second row opens its window for the first time
                        listInFront()
                        SelectOnly(main, 1)
-                       GetType(Form).GetMethod("OnKeyDown", nonPublic).Invoke(main, {New KeyEventArgs(Keys.Enter)})
+                       Press(main, Keys.Enter)
                        ' F3, the window menu and a click into the list bring it back, a click into the window brings that
-                       For Each bring As Action In {Sub() GetType(Form).GetMethod("OnKeyDown", nonPublic).Invoke(main, {New KeyEventArgs(Keys.F3)}),
+                       For Each bring As Action In {Sub() Press(main, Keys.F3),
                                                     Sub() main.tsbtnWindows.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = main.ListForm.Text).PerformClick(),
-                                                    Sub() click(main.ListForm)}
+                                                    Sub() ClickInto(main, main.ListForm)}
                            bring()
                            Ui.Pump()
                            listInFront()
-                           click(second)
+                           ClickInto(main, second)
                            Ui.Pump()
                            Assert.Equal({True, False, False}, {items.ContainsKey("tsbtnColor"), items.ContainsKey("tsbtnRead"), main.tsFilesList.Visible})
                        Next
@@ -107,7 +110,7 @@ Public Class WindowTests
                        Dim click = Sub(f As Form) ClickInto(main, f)
                        Dim routes As Action(Of Form)() = {click, Sub(f) main.tsbtnWindows.DropDownItems(f.Text).PerformClick(),
                                                          Sub(f)
-                                                             GetType(Form).GetMethod("OnKeyDown", nonPublic).Invoke(main, {New KeyEventArgs(Keys.F3)})
+                                                             Press(main, Keys.F3)
                                                              Ui.Pump()
                                                              click(f)
                                                          End Sub}
