@@ -82,8 +82,8 @@ Public Class f_Settings
                     MyWholeSubKey = String.Format(Me.MySubKey, MyExt)
                     ' CreateSubKey builds every missing level of the path before the default value
                     ' is written.
-                    Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(MyWholeSubKey)
-                    Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(MyWholeSubKey, True)
+                    Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(MyWholeSubKey).Close()
+                    Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(MyWholeSubKey, True).Close()
                     My.Computer.Registry.SetValue("HKEY_CLASSES_ROOT\" + MyWholeSubKey, "", MyFinalClass, Microsoft.Win32.RegistryValueKind.String)
 
                     MyLine = MyExt + " created"
@@ -96,7 +96,7 @@ Public Class f_Settings
                 End Try
             Next
             ' The "*" key adds the viewer's verb to the context menu of every file type.
-            Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("*\shell\BravoVel Tamara Viewer\command")
+            Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("*\shell\BravoVel Tamara Viewer\command").Close()
             My.Computer.Registry.SetValue("HKEY_CLASSES_ROOT\*\shell\BravoVel Tamara Viewer\command", "", MyFinalClass, Microsoft.Win32.RegistryValueKind.String)
         End If
     End Sub
@@ -115,8 +115,9 @@ Public Class f_Settings
             For Each j As String In MyExts
                 ' Mono keeps registry key names in lower case, hence no case in the comparison.
                 If String.Compare(i, "." + j, True) = 0 Then
-                    ' Removes the whole extension key, not just its shell\open branch.
-                    Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree("." + j)
+                    ' Removes only the open command that Connect wrote; the extension key keeps its
+                    ' other values and handlers.
+                    Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree(String.Format(MySubKey, j), False)
                     Exit For
                 End If
             Next
@@ -153,10 +154,15 @@ Public Class f_Settings
                             ' Always follows the first subkey down to a leaf, so
                             ' ".pdf\shell\open\command" yields the command string.
                             While NextSubKeyNames.Length > 0
+                                Dim ParentKey As Microsoft.Win32.RegistryKey = ExtKey
                                 ExtKey = ExtKey.OpenSubKey(NextSubKeyNames(0))
+                                ParentKey.Close()
                                 NextSubKeyNames = ExtKey.GetSubKeyNames
                             End While
-                            txtInfo.Text += vbNewLine + ExtKey.GetValue("").ToString
+                            ' A leaf without a default value (an emptied open verb, OpenWithProgids)
+                            ' adds an empty line.
+                            txtInfo.Text += vbNewLine + CStr(ExtKey.GetValue(""))
+                            ExtKey.Close()
                             Exit For
                         End If
                     Next

@@ -73,6 +73,8 @@ Public Class SettingsTests
                    Using boxes As New DialogAnswerer
                        Dim f = OpenSettings(Ui.StartMain())
                            Dim main = CType(f.MdiParent, f_Main)
+                       ' An extension that already has a system association keeps it after the disconnect.
+                       root.CreateSubKey("." & exts(0)).SetValue("Content Type", "text/plain")
                        Try
                            f.tsbtnConnect.PerformClick()
                            Assert.Contains(S.FileExtensions, boxes.Seen.Single())
@@ -85,11 +87,15 @@ Public Class SettingsTests
                        Finally
                            f.tsbtnDisconnect.PerformClick()
                        End Try
-                       Assert.Empty(root.GetSubKeyNames().Where(Function(k) exts.Any(Function(x) String.Compare(k, "." & x, True) = 0)))
+                       Assert.All(exts, Sub(x) Assert.Null(root.OpenSubKey("." & x & "\shell\open\command")))
+                       Assert.Equal("text/plain", root.OpenSubKey("." & exts(0)).GetValue("Content Type"))
                        Assert.Null(root.OpenSubKey("*\shell\BravoVel Tamara Viewer"))
                        f.tsbtnDisconnect.PerformClick() ' nothing is connected now
-                       f.tsbtnShowCurrent.PerformClick()
-                       Assert.Equal("", f.txtInfo.Text)
+                       f.tsbtnShowCurrent.PerformClick() ' open verbs left without a command
+                       Assert.DoesNotContain("%1", f.txtInfo.Text)
+                       For Each x In exts
+                           root.DeleteSubKeyTree("." & x, False)
+                       Next
                        main.Close() : main.Dispose()
                    End Using
                End Sub)
