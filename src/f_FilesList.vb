@@ -125,7 +125,7 @@ Public Class f_FilesList
             'Check for FileDrop from Outlook
             Dim ms As MemoryStream = e.Data.GetData("FileContents")
             Dim z As Integer = 0
-            Dim bytes(ms.Length) As Byte
+            Dim bytes(ms.Length - 1) As Byte
             ' The dropped message contents are written to a temporary file because ReadFile_Step_2
             ' takes a path.
             Dim TmpPath As String = System.IO.Path.GetTempFileName()
@@ -135,16 +135,15 @@ Public Class f_FilesList
             Loop
             Dim fileStream As New StreamWriter(TmpPath)
             With fileStream
-                ' The bytes are decoded with the system ANSI code page. StreamWriter then writes
-                ' the text as UTF-8.
-                .Write(System.Text.Encoding.Default.GetString(bytes))
+                ' The bytes are written as they came, so ReadFile_Step_2 decodes them itself.
+                .BaseStream.Write(bytes, 0, bytes.Length)
                 .Flush()
                 .Close()
                 .Dispose()
             End With
 
             Dim objRF_FFD_FD_O As New c_ReadFiles
-            If Not objRF_FFD_FD_O.ReadFile_Step_2(TmpPath, SingleFile) Then Exit Sub
+            If Not objRF_FFD_FD_O.ReadFile_Step_2(TmpPath, SingleFile) Then My.Computer.FileSystem.DeleteFile(TmpPath) : Exit Sub
 
             My.Computer.FileSystem.DeleteFile(TmpPath)
         ElseIf e.Data.GetDataPresent(GetType(List(Of String))) Then
@@ -246,12 +245,13 @@ Public Class f_FilesList
                     Return Ht.RowIndex
                 Else
                     ' If nothing is selected, this throws. The error is shown and the function
-                    ' then returns 0, not -1.
+                    ' then returns -1.
                     Return .SelectedRows(0).Index
                 End If
             End With
         Catch ex As Exception
             ErrMsg(ex.Message, "Get Row Edit File")
+            Return -1
         End Try
     End Function
     Private Function GetFileIcon(ByVal mName As String) As Boolean
@@ -261,6 +261,8 @@ Public Class f_FilesList
 
         ' Only Info.hIcon is used. It receives the small icon of the given file.
         hImg = SHGetFileInfo(mName, 0, Info, Marshal.SizeOf(Info), SHGFI_ICON Or SHGFI_SMALLICON)
+        ' A file that is gone gives no icon; the button keeps its image.
+        If hImg = IntPtr.Zero Then Return False
         Dim ObjIcon As Icon = Icon.FromHandle(Info.hIcon)
         Imgs.Images.Add(ObjIcon)
 
@@ -288,6 +290,7 @@ Public Class f_FilesList
             ' end with a separator, because the two values are joined without one.
             Dim MyStreamReader As New StreamReader(MyRow.Cells(8).Value.ToString & MyRow.Cells(6).Value.ToString)
             Dim MyString As String = MyStreamReader.ReadToEnd()
+            MyStreamReader.Close()
             ' Every space is shown as Chr(183), so blank padding in the lines becomes visible.
             MyString = MyString.Replace(" "c, Chr(183))
             Dim strSplit() As String = Split(MyString, vbLf)

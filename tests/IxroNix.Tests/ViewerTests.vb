@@ -30,6 +30,8 @@ Public Class ViewerTests
                        Ui.Pump()
                        viewer = main.MdiChildren.OfType(Of f_OriginalShow)().Single()
                        Assert.Equal(path, viewer.Text)
+                       ' The viewer holds the text, not the file.
+                       IO.File.Open(path, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None).Close()
                        Dim text = viewer.txtRichText.Text
                        Dim second = text.IndexOf(vbLf & "H") + 1
                        ' The caret stands at the second header and only its block is marked.
@@ -80,6 +82,10 @@ Public Class ViewerTests
                    ' At the next start the list takes the chosen editor's icon again.
                    Using list As New f_FilesList
                        Assert.NotNull(list.tsbtnOpenInEditor.Image)
+                   End Using
+                   ' An editor that is gone gives no icon, and the list still opens.
+                   My.Settings.EditorPath = editor & ".gone"
+                   Using list As New f_FilesList
                    End Using
                    My.Settings.EditorPath = ""
                    main.Close()
