@@ -313,6 +313,8 @@ FineOK:
     End Sub
 
     Private Sub lstFieldNames_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstFieldNames.SelectedIndexChanged
+        ' FillList's clearing of the list leaves no field chosen; the next choice hides the old column.
+        If lstFieldNames.SelectedIndex = -1 Then Exit Sub
         Try
             With dgvValue
                 ' FillList may have cleared the columns, so the previous index can be out of
