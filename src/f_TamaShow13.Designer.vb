@@ -276,7 +276,7 @@ Partial Class f_TamaShow13
         Me.lstHeader.AllowUserToDeleteRows = False
         Me.lstHeader.AllowUserToOrderColumns = True
         DataGridViewCellStyle50.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
-        DataGridViewCellStyle50.ForeColor = System.Drawing.Color.White
+        DataGridViewCellStyle50.BackColor = System.Drawing.Color.White
         DataGridViewCellStyle50.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.lstHeader.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle50
         resources.ApplyResources(Me.lstHeader, "lstHeader")

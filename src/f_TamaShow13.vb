@@ -195,7 +195,7 @@ Partial Public Class f_TamaShow13
 
         ' Dragging starts only with Shift held and the pointer inside the row-header strip.
         If My.Computer.Keyboard.ShiftKeyDown Then
-            If e.Location.X > lstDetail.Left And e.Location.X < lstDetail.Left + lstDetail.RowHeadersWidth Then
+            If e.Location.X > 0 And e.Location.X < lstDetail.RowHeadersWidth Then
                 Rows = New List(Of DataGridViewRow)
                 For Each objRow In lstDetail.SelectedRows()
                     Rows.Add(objRow)
@@ -255,7 +255,7 @@ Partial Public Class f_TamaShow13
 
         If Me.MouseIsDown Then
             If scrollX Or scrollY Then
-                If e.Location.X > lstDetail.Left And e.Location.X < lstDetail.Left + lstDetail.RowHeadersWidth Then
+                If e.Location.X > 0 And e.Location.X < lstDetail.RowHeadersWidth Then
                     Rows = New List(Of DataGridViewRow)
                     For Each objRow In lstDetail.SelectedRows()
                         Rows.Add(objRow)

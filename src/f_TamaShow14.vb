@@ -114,7 +114,7 @@ Public Class f_TamaShow14
             mPos = e.Location
             ' A drag starts only with Shift held and the press in the row-header strip. The
             ' payload type must match the one DragOver accepts.
-            If (mPos.X > lstDetail.Left And e.Location.X < lstDetail.Left + lstDetail.RowHeadersWidth) Then
+            If (mPos.X > 0 And e.Location.X < lstDetail.RowHeadersWidth) Then
                 Dim lst As New List(Of DataGridViewRow)()
                 For Each row As DataGridViewRow In lstDetail.SelectedRows
                     lst.Add(row)
