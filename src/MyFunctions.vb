@@ -663,7 +663,7 @@ Module MyFunctions
             wriXML.WriteLine("<Row>")
             For Each MyCell In HeaderGrid.Rows(0).Cells
                 wriXML.WriteLine("<Cell ss:StyleID=" & Chr(34) & "Default" & Chr(34) & ">")
-                wriXML.WriteLine(String.Format("<Data ss:Type=""String"">{0}</Data>", MyCell.Value.ToString))
+                wriXML.WriteLine(String.Format("<Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(MyCell.Value.ToString)))
                 wriXML.WriteLine("</Cell>")
             Next
             wriXML.WriteLine("</Row>")
@@ -709,7 +709,7 @@ Module MyFunctions
                                 Case Else
                                     wriXML.WriteLine("<Cell ss:StyleID=" & Chr(34) & "Default" & Chr(34) & ">")
                             End Select
-                            wriXML.WriteLine(String.Format("<Data ss:Type=""String"">{0}</Data>", MyCell.Value.ToString))
+                            wriXML.WriteLine(String.Format("<Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(MyCell.Value.ToString)))
                             wriXML.WriteLine("</Cell>")
                         End If
                     Next

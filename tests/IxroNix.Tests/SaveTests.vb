@@ -201,6 +201,10 @@ Public Class SaveTests
                        detail.Rows(1).Cells(0).Style.BackColor = Color.PowderBlue
                        detail.Rows(1).Cells(3).Style.BackColor = Color.Coral
                        detail.Rows(2).Visible = False
+                       ' values with "&" and "<", in a header and a detail cell
+                       Dim header = Grid(tam, "lstHeader")
+                       header.Rows(0).Cells(header.ColumnCount - 1).Value = "A&B <1>"
+                       detail.Rows(1).Cells(8).Value = "MILLER & <SONS>"
                        Dim dir = Folder()
                        main.tsbtnSaveAsExcel.PerformClick()
                        Ui.Pump()
@@ -217,6 +221,7 @@ Public Class SaveTests
                        Assert.Equal("TRAVELLER_NAME", data(3, 8))
                        Assert.Equal({"SMITH", "Orange"}, {data(4, 8), style(4, 8)})
                        Assert.Equal({"PowderBlue", "Coral", "Default"}, {style(5, 0), style(5, 3), style(5, 8)})
+                       Assert.Equal({"A&B <1>", "MILLER & <SONS>"}, {data(1, header.ColumnCount - 1), data(5, 8)})
                        Finish(main)
                    End Using
                End Sub)
