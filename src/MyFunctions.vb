@@ -1279,7 +1279,7 @@ Module MyFunctions
                 'select all cells where string was found
                 For Each MyCell In MyRow.Cells
                     If MyCell.Visible = True Then
-                        If MyCell.Value.ToString.ToUpper.Contains(SearchString) Then
+                        If Not IsNothing(MyCell.Value) AndAlso MyCell.Value.ToString.ToUpper.Contains(SearchString) Then
                             MyCell.Style.BackColor = Drawing.Color.LightCoral
                         End If
                     End If
