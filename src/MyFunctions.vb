@@ -266,9 +266,7 @@ Module MyFunctions
 
             'HeaderGrid: DATA (CSV)
             '-----------------------
-            For Each MyRow In HeaderGrid.Rows
-                DGVLine(HeaderGrid.Rows, True, Separator)
-            Next
+            DGVLine(HeaderGrid.Rows, True, Separator)
 
             'DetailGrid: COLUMN HEADER (CSV)
             '--------------------------------
