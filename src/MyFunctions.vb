@@ -305,6 +305,7 @@ Module MyFunctions
 
         Catch ex As Exception
             ErrMsg(ex.Message, "CF_CSV")
+            If Not IsNothing(sWriter) Then sWriter.Close()
             Return False
         End Try
 
