@@ -384,6 +384,7 @@ Module MyFunctions
 
         Catch ex As Exception
             MsgBox("Header wrong")
+            sWriterHTML.Close()
             Return False
         End Try
 
