@@ -426,6 +426,9 @@ Module MyFunctions
 
             End With
         Catch ex As Exception
+            ErrMsg(ex.Message, "CF_HTML")
+            sWriterHTML.Close()
+            Return False
         End Try
 
         'Main code HTML (Writing and Closing)
