@@ -436,6 +436,7 @@ Module MyFunctions
         sWriterHTML.WriteLine(htmlEnd)
         sWriterHTML.Flush()
         sWriterHTML.Close()
+        Return True
 
     End Function
 
