@@ -458,7 +458,7 @@ Module MyFunctions
         Dim writestring As String = ""
         Dim DetailGrid, HeaderGrid As DataGridView
         Dim MyHeaderRow As DataGridViewRow
-        Dim writer As StreamWriter
+        Dim writer As StreamWriter = Nothing
         Dim UseOnlySelected As Boolean = False
         Dim FileContentlength As Integer
 
@@ -560,6 +560,7 @@ Module MyFunctions
 
         Catch ex As Exception
             ErrMsg(ex.Message, "CF_TAMARA")
+            If Not IsNothing(writer) Then writer.Close()
             Return False
         End Try
 
