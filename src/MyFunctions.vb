@@ -970,6 +970,7 @@ Module MyFunctions
             SaveFileSuccesString = String.Format(My.Resources.MsgFileCreationFailure, Filename, Filepath)
             MsgBox(SaveFileSuccesString, MsgBoxStyle.Exclamation)
         End If
+        Return SaveFileSucces
 
     End Function
 
