@@ -2000,7 +2000,7 @@ Module MyFunctions
         Dim WriteFile As New SaveFileDialog
         Dim OutFile As String = ""
         Dim SearchString As String = ""
-        Dim ReadLine As StreamReader
+        Dim ReadLine As StreamReader = Nothing
         Dim CurrentLine As String = ""
         Dim CurrentFile As String = ""
         Dim IsTAM As Boolean = False
@@ -2230,10 +2230,12 @@ Module MyFunctions
 
                     End While
 
-                    ReadLine.Dispose()
                 Catch ex As Exception
                     ErrMsg(ex.Message, "Special Search")
                     StatusLabelMain.Text = CurrentFile & " not read."
+                Finally
+                    ' The file is closed also when "ESC" leaves the Try or a read fails.
+                    If Not IsNothing(ReadLine) Then ReadLine.Dispose()
                 End Try
             Next
             StatusLabelMain.Text = My.Resources.StatusIdle
