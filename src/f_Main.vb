@@ -1254,12 +1254,14 @@ Nauvadis:
     End Sub
 
     ''' <summary>
-    ''' The check image shows the state: while it is shown, CorrectionStatus is False. Any child not
-    ''' named f_TamaShow13 is cast to f_TamaShow14.
+    ''' The check image shows the state: while it is shown, CorrectionStatus is False. Only a record
+    ''' window in front is changed; one not named f_TamaShow13 is cast to f_TamaShow14.
     ''' </summary>
     Private Sub tsbtnDisableCorrections_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnDisableCorrections.Click
 
         Dim MyPort As Boolean
+
+        If Not TAMForms.Contains(ActiveMdiChild) Then Exit Sub
 
         If IsNothing(tsbtnDisableCorrections.Image) Then
             MyPort = False

@@ -126,6 +126,23 @@ Public Class LccMatchingTests
     End Sub
 
     <Fact>
+    Public Sub DisableCorrectionsWithTheMatchingWindowInFrontChangesNoWindow()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim main = Ui.StartMain(RecordFile())
+                       Dim f = OpenMatching(main)
+                       Assert.Same(f, main.ActiveMdiChild)
+                       main.tsbtnDisableCorrections.PerformClick()
+                       Ui.Pump()
+                       Assert.True(MyFunctions.CorrectionSelection)
+                       Assert.True(CType(main.TAMForms(0), f_TamaShow13).CorrectionStatus)
+                       Assert.Empty(boxes.Seen)
+                       main.Close() : main.Dispose()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ManualPairIsUndoneOrMatched()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
