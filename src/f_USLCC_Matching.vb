@@ -126,7 +126,12 @@ Public Class f_USLCC_Matching
         With myOpen
             .Filter = "*.csv|*.csv"
             If .ShowDialog() = DialogResult.OK Then
-                myStreamReader = New StreamReader(.FileName)
+                Try
+                    myStreamReader = New StreamReader(.FileName)
+                Catch ex As Exception
+                    ErrMsg(ex.Message, "Open PICT File")
+                    Exit Sub
+                End Try
                 Cursor = Cursors.WaitCursor
                 Application.DoEvents()
                 FileAsString = myStreamReader.ReadToEnd

@@ -126,6 +126,26 @@ Public Class LccMatchingTests
     End Sub
 
     <Fact>
+    Public Sub APictFileHeldOpenElsewhereGivesTheErrorMessage()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim f = OpenMatching(Ui.StartMain(RecordFile()))
+                       Dim main = CType(f.MdiParent, f_Main)
+                       f.tsDateFormat.SelectedIndex = 0
+                       Dim csv = Pict(";", "Smith John;05.03.2024;125,50;2791234567;4111;FRAMUC;PK;EUR;A;x")
+                       Using New FileStream(csv, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+                           OpenPict(f, csv)
+                       End Using
+                       Assert.Contains(boxes.Seen, Function(s) s.Contains("Open PICT File"))
+                       Assert.Equal(0, f.dgvPICT.Rows.Count)
+                       OpenPict(f, csv)
+                       Assert.Equal({"SMITHJOHN2024030512550"}, Keys(f.dgvPICT))
+                       main.Close() : main.Dispose()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub DisableCorrectionsWithTheMatchingWindowInFrontChangesNoWindow()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
