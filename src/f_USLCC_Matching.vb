@@ -180,7 +180,7 @@ Public Class f_USLCC_Matching
             Else
                 ' Keep the PICT key as it was before it is overwritten, so UndoMemo can put it
                 ' back.
-                memLine = New MemoLine(r, TAMRow, dgvPICT.Rows(TAMRow).Cells("KeyColumn").Value.ToString)
+                memLine = New MemoLine(r, TAMRow, CStr(dgvPICT.Rows(TAMRow).Cells("KeyColumn").Value))
                 MemoList.Add(memLine)
                 With dgvPICT
                     ' Copying the Tamara key into the PICT row is what pairs the two rows by hand.
@@ -455,7 +455,8 @@ Public Class f_USLCC_Matching
                 ' holds the current cell resets dgvTAM's selection.
                 For Each Row In dgvTAM.Rows
                     CelTAM = Row.Cells("KeyColumn")
-                    If CelPict.Value.ToString = CelTAM.Value.ToString Then
+                    ' CStr: a PICT row whose key could not be built keeps an empty key cell.
+                    If CStr(CelPict.Value) = CStr(CelTAM.Value) Then
                         ' The colour is set before CreateUploadRecord. If no upload record can be
                         ' built, the row stays in the grid with this colour.
                         dgvPICT.Rows(CelPict.RowIndex).DefaultCellStyle.BackColor = Color.BlanchedAlmond

@@ -126,6 +126,31 @@ Public Class LccMatchingTests
     End Sub
 
     <Fact>
+    Public Sub APictRowWithoutKeyLeavesTheOtherRowsToMatchAndIsPairedByHand()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim f = OpenMatching(Ui.StartMain(RecordFile()))
+                       Dim main = CType(f.MdiParent, f_Main)
+                       f.tsDateFormat.SelectedIndex = 0
+                       ' Doe's date has no "." in it, so its key cannot be built and its key cell stays empty
+                       OpenPict(f, Pict(";", "Smith John;05.03.2024;125,50;2791234567;4111;FRAMUC;PK;EUR;A;x",
+                                        "Doe Jane;06-03-2024;90,00;3329999999;4222;MUCFRA;PK;EUR;A;y"))
+                       Assert.Equal({"SMITHJOHN2024030512550", Nothing}, Keys(f.dgvPICT))
+                       f.tsbtnMatch.PerformClick()
+                       Assert.Equal({Nothing}, Keys(f.dgvPICT))
+                       Assert.Equal({"DOEJANE202403069000"}, Keys(f.dgvTAM))
+                       Assert.Contains(boxes.Seen, Function(s) s.EndsWith("All matches are made."))
+                       Drag(f, 0, 0)
+                       f.tsbtnMatch.PerformClick()
+                       Assert.Equal(0, f.dgvPICT.Rows.Count)
+                       Assert.Equal({"Doe Jane", "Smith John"}, f.dgvMini.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(3).Value)).OrderBy(Function(v) v).ToArray())
+                       Assert.Empty(boxes.Seen.Where(Function(s) s.Contains("Run Through") OrElse s.Contains("drag")))
+                       main.Close() : main.Dispose()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub APictFileHeldOpenElsewhereGivesTheErrorMessage()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
