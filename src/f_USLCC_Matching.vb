@@ -770,6 +770,7 @@ Public Class f_USLCC_Matching
             Return True
         Catch ex As Exception
             ErrMsg(ex.Message, "Create Upload Record")
+            dgvMini.Rows.Remove(rowMini)
             Return False
         End Try
 

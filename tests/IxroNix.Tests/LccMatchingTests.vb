@@ -151,6 +151,30 @@ Public Class LccMatchingTests
     End Sub
 
     <Fact>
+    Public Sub AnUploadRecordThatCannotBeBuiltLeavesNoRowToSave()
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim f = OpenMatching(Ui.StartMain(RecordFile()))
+                       Dim main = CType(f.MdiParent, f_Main)
+                       f.tsDateFormat.SelectedIndex = 0
+                       ' ZZ names no column of the upload record
+                       OpenPict(f, Pict(";", "Smith John;05.03.2024;125,50;2791234567;4111;FRAMUC;PKZZ;EUR;A;x"))
+                       f.tsbtnMatch.PerformClick()
+                       Assert.Contains(boxes.Seen, Function(s) s.Contains("Create Upload Record"))
+                       Assert.Equal({"SMITHJOHN2024030512550"}, Keys(f.dgvPICT))
+                       Assert.Equal(0, f.dgvMini.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+                       Dim up As String = Path.Combine(Path.GetTempPath(), "ixronix-upload-" & Guid.NewGuid().ToString("N"))
+                       Using New FileDialogAnswerer(up)
+                           f.tsbtnMiniUpload.PerformClick()
+                       End Using
+                       Assert.Empty(File.ReadAllLines(up))
+                       File.Delete(up)
+                       main.Close() : main.Dispose()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub APictFileHeldOpenElsewhereGivesTheErrorMessage()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
