@@ -529,9 +529,10 @@ Public Class f_USLCC_Matching
                 .ColumnHeadersHeightSizeMode = dgvTAM.ColumnHeadersHeightSizeMode
                 .ColumnHeadersDefaultCellStyle = dgvTAM.ColumnHeadersDefaultCellStyle
 
-                ' Loading a file replaces all earlier PICT rows and columns.
+                ' Loading a file replaces all earlier PICT rows and columns, and their menu items.
                 .Rows.Clear()
                 .Columns.Clear()
+                tsbtnPICTFields.DropDownItems.Clear()
             End With
         Catch ex As Exception
             ErrMsg(ex.Message, "Get PICT data - Design")

@@ -119,6 +119,9 @@ Public Class LccMatchingTests
                        OpenPict(f, Pict(";", "Smith John;03/05/2024;1,00;2791234567;4111;FRAMUC;PK;EUR;A;x"))
                        Assert.Contains(boxes.Seen, Function(s) s.Contains("different local setting"))
                        Assert.Equal({"SMITHJOHN20240305100"}, Keys(f.dgvPICT))
+                       ' the fields menu offers the second file's columns once each, in column order
+                       Assert.Equal(f.dgvPICT.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name).ToArray(),
+                                    f.tsbtnPICTFields.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Name).ToArray())
                        Assert.Empty(boxes.Seen.Where(Function(s) s.Contains("Error")))
                        main.Close() : main.Dispose()
                    End Using
