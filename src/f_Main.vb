@@ -521,7 +521,7 @@ Public Class f_Main
 
                         MyFilePath = .FileName
 
-                        Dim MyReportFile As New StreamReader(.FileName)
+                        Using MyReportFile As New StreamReader(.FileName)
                         With MyReportFile
                             ' The first four lines must identify a report: a title line, then
                             ' lines containing the file name, receipt and logical file count
@@ -741,6 +741,7 @@ Public Class f_Main
                             End If
 
                         End With
+                        End Using
 
                     End If
 

@@ -23,11 +23,14 @@ Public Class ReportMetaSearchTests
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
                        Dim main = Start14("M")
-                       dialogs.Paths.Enqueue(Ui.TempFile("r.txt", Report(german, "TM-MA", "123456789012", Rows4)))
+                       Dim path = Ui.TempFile("r.txt", Report(german, "TM-MA", "123456789012", Rows4))
+                       dialogs.Paths.Enqueue(path)
                        main.tsmMatchReport.PerformClick()
                        Ui.Pump()
                        Dim detail = Grid(main.TAMForms(0), "lstDetail")
                        Assert.Empty(boxes.Seen)
+                       ' the report is closed after the match: it can be written again
+                       IO.File.WriteAllText(path, "")
                        Assert.Equal({Color.PowderBlue, Color.Coral, Color.Coral}, {detail.Rows(1).Cells(0).Style.BackColor, detail.Rows(1).Cells(5).Style.BackColor, detail.Rows(1).Cells(39).Style.BackColor})
                        Assert.Equal({Color.PowderBlue, Color.Orange, Color.Empty}, {detail.Rows(0).Cells(0).Style.BackColor, detail.Rows(0).Cells(39).Style.BackColor, detail.Rows(0).Cells(38).Style.BackColor})
                        Finish(main)
@@ -44,10 +47,12 @@ Public Class ReportMetaSearchTests
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer, dialogs As New FileDialogAnswerer
                        Dim main = Start14(type)
-                       dialogs.Paths.Enqueue(Ui.TempFile("r.txt", Report(False, code, pid, count)))
+                       Dim path = Ui.TempFile("r.txt", Report(False, code, pid, count))
+                       dialogs.Paths.Enqueue(path)
                        main.tsmMatchReport.PerformClick()
                        Ui.Pump()
                        Assert.Contains(message, boxes.Seen.Single())
+                       IO.File.WriteAllText(path, "")
                        Assert.Equal(Color.Empty, Grid(main.TAMForms(0), "lstDetail").Rows(1).Cells(5).Style.BackColor)
                        Finish(main)
                    End Using
