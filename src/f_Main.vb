@@ -1128,6 +1128,7 @@ Public Class f_Main
                             MyFileNameList.Add(MyMetaFileName.Substring(9))
                         End If
                     Loop
+                    MyMetaFile.Dispose()
 
                     If MyFileNameList.Count <> MyListDetailMeta.Rows.Count Then
                         MsgBox(My.Resources.MsgMetaFileRowCount, MsgBoxStyle.Critical, "Meta File")
