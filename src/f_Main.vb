@@ -214,8 +214,8 @@ Public Class f_Main
                             Dim MyBox As ListBox = DirectCast(ActiveCtrl, ListBox)
 
                             ' Removing from SelectedItems deselects the entries; the list items
-                            ' themselves stay.
-                            For Each i As Object In MyBox.SelectedItems
+                            ' themselves stay. A copy is walked, as each removal changes SelectedItems.
+                            For Each i As Object In MyBox.SelectedItems.Cast(Of Object).ToList
                                 MyBox.SelectedItems.Remove(i)
                             Next
 
