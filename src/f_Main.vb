@@ -322,6 +322,7 @@ Public Class f_Main
                     MyFunctions.ToggleSelection(ActiveMdiChild, SelectionColor, Value)
                 End If
             End With
+            tsStatus.Text = ""
 
         Catch ex As Exception
 
@@ -329,7 +330,6 @@ Public Class f_Main
 
         End Try
 
-        tsStatus.Text = ""
         Cursor = Cursors.Default
 
     End Sub
