@@ -813,13 +813,13 @@ Public Class f_Main
 
                                     Dim LineArray() As String = Strings.Split(MyLine.Trim, " ")
                                     Dim FindCol As Boolean = False
-                                    Dim MySpalte As Integer
+                                    Dim MySpalte As Integer = 0
                                     Dim Spaltef As Integer
 
                                     ' The first non-empty token is the record number, the second
                                     ' the field number. Record n addresses row n - 2, e.g. record
-                                    ' 7 is row 5.
-                                    For a As Integer = 0 To LineArray.Length
+                                    ' 7 is row 5. Without a field number the row's first cell is named.
+                                    For a As Integer = 0 To LineArray.Length - 1
                                         If Not String.IsNullOrEmpty(LineArray(a)) Then
                                             If Not FindCol Then
                                                 Spaltef = CInt(Val(LineArray(a))) - 2
