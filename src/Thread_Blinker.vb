@@ -14,9 +14,9 @@ Public Class Thread_Blinker
         Dim TimeOld As Integer = Now.Millisecond
         ' Runs until StopBlink sets _Stop.
         Do While _Stop = False
-            ' Now.Millisecond restarts at 0 every second, so a start above 599 toggles on the next
-            ' pass instead of waiting for a value it may never reach.
-            If TimeOld + 300 < Now.Millisecond Or TimeOld > 599 Then
+            ' Now.Millisecond restarts at 0 every second, so the time since the last toggle is
+            ' counted modulo 1000; a toggle above 599 waits its 300 ms past the wrap as well.
+            If (Now.Millisecond - TimeOld + 1000) Mod 1000 > 300 Then
                 ' _ShowHide starts True, so the first toggle shows the text.
                 ' The label is set on its owner's thread: under Mono, text set from this thread
                 ' corrupts the drawing of the window (seen as a crash in libgdiplus).

@@ -135,4 +135,22 @@ Public Class ReportMetaSearchTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SpecialSearchBlinkerTogglesItsStatusEvery300Milliseconds()
+        Ui.Run(Sub()
+                   Dim main = Ui.StartMain(), toggles As Integer
+                   ' The blinker as SpecialSearch runs it while the search thread works.
+                   Dim blinker As New Thread_Blinker(StatusLabelMain, My.Resources.MsgSearching)
+                   AddHandler StatusLabelMain.TextChanged, Sub() toggles += 1
+                   Dim t As New Threading.Thread(AddressOf blinker.Blinktext)
+                   t.Start()
+                   Ui.Pump(2000)
+                   blinker.StopBlink()
+                   Ui.Pump()
+                   Assert.True(t.Join(1000))
+                   Assert.InRange(toggles, 3, 7)
+                   Finish(main)
+               End Sub)
+    End Sub
+
 End Class
