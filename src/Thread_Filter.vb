@@ -26,6 +26,7 @@ Public Class Thread_Filter
     Private ImgCheck As Image = My.Resources.check
     Private FilterListFinal As New List(Of String)
     Private FilterListColsVals As New List(Of String)
+    Private FilterSequence As Integer
 
     Friend CounterVisible As Integer
     Friend CounterInvisible As Integer
@@ -330,9 +331,11 @@ Public Class Thread_Filter
 
     Public Function SetFilter() As Boolean
         Try
-            ' Entry format is "column|value|sequence", the sequence being the list size at the
-            ' time, e.g. "Status|Open|0". Values must not contain "|".
-            FilterListColsVals.Add(ChosenColumn.Name & "|" & ChosenValue & "|" & FilterListColsVals.Count)
+            ' Entry format is "column|value|sequence", the sequence counting the values added,
+            ' e.g. "Status|Open|0"; a removal leaves no number to be given twice. Values must not
+            ' contain "|".
+            FilterListColsVals.Add(ChosenColumn.Name & "|" & ChosenValue & "|" & FilterSequence)
+            FilterSequence += 1
             Return True
         Catch ex As Exception
             Return False

@@ -267,6 +267,23 @@ Public Class RecordWindowTests
                        column.DropDownItems(1).PerformClick()
                        Ui.Pump()
                        Assert.Equal(3, Visible(det))
+                       ' Sign "+", type "A", sign off again, then amounts 10000 and 2500: the filter removed first
+                       ' leaves the type and the amount each their own place, and both filter.
+                       Dim sign = CType(w.tsFilter.DropDownItems("TRANSACTION_SIGN"), ToolStripDropDownItem)
+                       Dim amount = CType(w.tsFilter.DropDownItems("TRANSACTION_AMOUNT"), ToolStripDropDownItem)
+                       Dim pick = Sub(menu As ToolStripDropDownItem, text As String)
+                                      menu.PerformClick()
+                                      menu.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text.TrimStart("0"c) = text).PerformClick()
+                                      Ui.Pump()
+                                  End Sub
+                       Dim shown = Function() det.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Visible).Select(Function(r) CStr(r.Cells("TRANSACTION_AMOUNT").Value).TrimStart("0"c)).OrderBy(Function(a) a).ToArray()
+                       amount.PerformClick()
+                       pick(sign, "+")
+                       pick(column, "A")
+                       pick(sign, "+")
+                       pick(amount, "10000")
+                       pick(amount, "2500")
+                       Assert.Equal({"10000"}, shown())
                        Assert.Empty(boxes.Seen)
                    End Using
                    Finish()
