@@ -385,10 +385,10 @@ Public Class Thread_Filter
                     For Each MyRow In MyDGV.Rows
                         If MyRow.Visible <> FilterSuccess Then
                             MyProgressBar.Value += 1
-                            ' subStr(1) joins all chosen values of the column without separator,
-                            ' e.g. "OpenClosed"; a row matches when its cell text occurs anywhere
-                            ' in it, so empty text always matches.
-                            If subStr(1).Contains(MyRow.Cells(subStr(0)).Value.ToString) Then
+                            ' subStr(1) joins all chosen values of the column, each between line
+                            ' feeds, e.g. vbLf & "Open" & vbLf & vbLf & "Closed" & vbLf; a row
+                            ' matches when its cell text is one of them.
+                            If subStr(1).Contains(vbLf & MyRow.Cells(subStr(0)).Value.ToString & vbLf) Then
                                 MyRow.Visible = True
                                 CounterVisible += 1
                             Else
@@ -426,7 +426,8 @@ Public Class Thread_Filter
 
     ''' <summary>
     ''' Merges the entries per column into "column|joined values|lowest sequence", ordered by that
-    ''' sequence. Example: "B|x|0", "A|y|1", "B|z|2" become "B|xz|0", "A|y|1".
+    ''' sequence. Example: "B|x|0", "A|y|1", "B|z|2" become "B|xz|0", "A|y|1", each value standing
+    ''' between line feeds ("xz" is vbLf &amp; "x" &amp; vbLf &amp; vbLf &amp; "z" &amp; vbLf).
     ''' </summary>
     Private Sub FilterListPrepare()
 
@@ -458,7 +459,7 @@ Public Class Thread_Filter
                 newVal = subStr(1) 'New Value
                 newNum = subStr(2)
                 If oldKey = newKey And newKey <> "||0" Then
-                    SB_val.Append(newVal)
+                    SB_val.Append(vbLf & newVal & vbLf)
                     If newNum < hiNum Then
                         hiNum = newNum
                     End If
@@ -468,7 +469,7 @@ Public Class Thread_Filter
                     SB_val.Length = 0
                     oldKey = newKey
                     hiNum = newNum
-                    SB_val.Append(newVal)
+                    SB_val.Append(vbLf & newVal & vbLf)
                 End If
             Next
 

@@ -288,6 +288,25 @@ Public Class RecordWindowTests
                    End Using
                    Finish()
                End Sub)
+        ' Row numbers 2 to 13: row 12 chosen shows that row alone, not also row 2 whose number is part of "12".
+        Ui.Run(Sub()
+                   Using boxes As New DialogAnswerer
+                       Dim lines = {("HNPARTNER0000120240115V01.400001DEU123400101" & F("FILE14", 30)).PadRight(850)}.Concat(
+                           Enumerable.Range(1, 12).Select(Function(i) Det14("A", "4111111111111111", "+", CStr(i), ""))).Concat({"TN00012".PadRight(850)})
+                       Dim main As f_Main = Nothing
+                       Dim w As f_TamaShow14 = Open(Ui.TempFile("f14rows.txt", String.Join(vbCrLf, lines) & vbCrLf), main)
+                       Dim det = Grid(w, "lstDetail")
+                       w.tsFilter.PerformClick()
+                       Dim rows = CType(w.tsFilter.DropDownItems("Row_Number"), ToolStripDropDownItem)
+                       rows.PerformClick()
+                       Ui.Pump()
+                       rows.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "12").PerformClick()
+                       Ui.Pump()
+                       Assert.Equal({"12"}, det.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Visible).Select(Function(r) CStr(r.Cells("Row_Number").Value)))
+                       Assert.Empty(boxes.Seen)
+                   End Using
+                   Finish()
+               End Sub)
     End Sub
 
     <Fact>
