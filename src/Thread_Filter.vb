@@ -398,11 +398,12 @@ Public Class Thread_Filter
                         End If
                         MyStatusLabel.Text = String.Format(My.Resources.StatusVisibleInvisible, CounterVisible, CounterInvisible)
                         Application.DoEvents()
-                        ' Escape on either form shows all rows and clears every filter.
+                        ' Escape on either form shows all rows, clears every filter and ends the run.
                         If MyMain.Tag.ToString = "ESC" Or MyDGV.FindForm.Tag.ToString = "ESC" Then
                             MyMain.Tag = ""
                             MyDGV.FindForm.Tag = ""
                             ShowAllRows()
+                            Exit Try
                         End If
                         Application.DoEvents()
                     Next

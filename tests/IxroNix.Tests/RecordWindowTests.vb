@@ -284,6 +284,12 @@ Public Class RecordWindowTests
                        pick(amount, "10000")
                        pick(amount, "2500")
                        Assert.Equal({"10000"}, shown())
+                       ' Escape while a filter on two columns runs shows all rows and clears the filter.
+                       AddHandler w.tslStatus.TextChanged, Sub()
+                                                               If w.tslStatus.Text = My.Resources.StatusFilterRunning Then Raise(main, "OnKeyDown", New KeyEventArgs(Keys.Escape))
+                                                           End Sub
+                       pick(amount, "2500")
+                       Assert.Equal({"10000", "2500", "700"}, shown())
                        Assert.Empty(boxes.Seen)
                    End Using
                    Finish()
