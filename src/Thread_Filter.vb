@@ -147,8 +147,10 @@ Public Class Thread_Filter
         Dim strValue As String = ""
 
         Try
-            MySortedColumn = MyColumn
-            If MyDGV.SortOrder = SortOrder.Ascending Then
+            ' The grid's sort before this column's, restored below; an unsorted grid keeps the
+            ' column FilterMe chose, ascending.
+            If Not MyDGV.SortedColumn Is Nothing Then MySortedColumn = MyDGV.SortedColumn
+            If MyDGV.SortOrder <> SortOrder.Descending Then
                 MySortOrder = ListSortDirection.Ascending
             Else
                 MySortOrder = ListSortDirection.Descending
