@@ -185,9 +185,9 @@ Public Class f_OpenFile
                 SearchItemIndex = -1
             End If
             For li As Int32 = SearchItemIndex + 1 To lvDirectories.Items.Count - 1
-                ' This matches against the key, which holds the full path, so text that occurs in
-                ' the folder path matches every item.
-                Dim liSub As String = lvDirectories.Items(li).Name
+                ' This matches against the text, the name alone; the key holds the full path, in
+                ' which text that occurs in the folder path would match every item.
+                Dim liSub As String = lvDirectories.Items(li).Text
                 If liSub.ToUpper.Contains(MyString) Then
                     'Suchstring im Namen vorhanden, also dieses Element aktiviern.
                     SearchItemIndex = li

@@ -47,6 +47,7 @@ Public Class ExplorerTests
                        Dim dir = IO.Path.GetDirectoryName(Ui.TempFile("MA_RECORD_1.txt", Records.Text(vbCrLf)))
                        IO.File.WriteAllText(IO.Path.Combine(dir, "plain.txt"), "x")
                        IO.File.WriteAllText(IO.Path.Combine(dir, "link.lnk"), "x")
+                       IO.File.WriteAllText(IO.Path.Combine(dir, "test.csv"), "x")
                        IO.Directory.CreateDirectory(IO.Path.Combine(dir, "sub"))
                        Dim parent = IO.Path.GetDirectoryName(dir) & "/"
                        Dim ex = OpenExplorer(main, dir)
@@ -64,6 +65,14 @@ Public Class ExplorerTests
                            found.Add(ex.lvDirectories.SelectedItems(0).Text)
                        Next
                        Assert.Equal({"MA_RECORD_1.txt", "plain.txt", "MA_RECORD_1.txt"}, found)
+                       ' The names are searched, not the paths: "test" is also in the folder's own name.
+                       ex.tsSearchText.Text = "test"
+                       found.Clear()
+                       For n = 1 To 2
+                           Raise(ex, "OnKeyDown", New KeyEventArgs(Keys.F12))
+                           found.Add(ex.lvDirectories.SelectedItems(0).Text)
+                       Next
+                       Assert.Equal({"test.csv", "test.csv"}, found)
                        ' Home goes up one folder.
                        Raise(ex, "OnKeyDown", New KeyEventArgs(Keys.Home))
                        Assert.Equal("Explore [" & parent & "]", ex.Text)
