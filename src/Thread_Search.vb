@@ -69,10 +69,11 @@ Public Class Thread_Search
 	Public Sub SearchDir()
 		Try
 			_MyDirs = My.Computer.FileSystem.GetDirectories(_MyPath, _MySearchOption, _MySearchString)
-			' Set only after a successful search. On an exception it stays False.
+			' Set only after a successful search. On an exception it stays False and IsError is set.
 			_IsCompleted = True
 		Catch ex As Exception
 			MyFunctions.ErrMsg(ex.Message, "Search Directory")
+			_IsError = True
 		Finally
 		End Try
 	End Sub

@@ -297,6 +297,8 @@ Public Class f_OpenFile
                     Me.Tag = ""
                     GoTo ExitDirs
                 End If
+                ' A folder that cannot be listed stays unopened; SearchDir has told why.
+                If TheadSearch.IsError Then GoTo ExitDirse
                 If TheadSearch.IsCompleted Then
                     MyDirs = TheadSearch.ResultSet
                     ' Reset because the same Thread_Search object is reused for the file search

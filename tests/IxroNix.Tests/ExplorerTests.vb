@@ -73,6 +73,14 @@ Public Class ExplorerTests
                            found.Add(ex.lvDirectories.SelectedItems(0).Text)
                        Next
                        Assert.Equal({"test.csv", "test.csv"}, found)
+                       ' A folder removed since it was listed is not opened; the error is told once.
+                       IO.Directory.Delete(IO.Path.Combine(dir, "sub"))
+                       ex.lvDirectories.SelectedItems.Clear()
+                       Item(ex, "sub").Selected = True
+                       Raise(ex.lvDirectories, "OnDoubleClick", EventArgs.Empty)
+                       Assert.Equal("Explore [" & dir & "/]", ex.Text)
+                       Assert.Contains("Search Directory", Assert.Single(boxes.Seen))
+                       boxes.Seen.Clear()
                        ' Home goes up one folder.
                        Raise(ex, "OnKeyDown", New KeyEventArgs(Keys.Home))
                        Assert.Equal("Explore [" & parent & "]", ex.Text)
