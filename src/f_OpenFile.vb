@@ -97,7 +97,8 @@ Public Class f_OpenFile
         ' MouseDown point.
         If XSub > 10 Then XisMoved = True 'Erst ab 10 Pixel.
         If YSub > 10 Then YisMoved = True 'Erst ab 10 Pixel.
-        If MouseIsDown AndAlso (XisMoved Or YisMoved) Then
+        ' The button held is asked too: nothing clears MouseIsDown when it is released.
+        If MouseIsDown AndAlso e.Button <> MouseButtons.None AndAlso (XisMoved Or YisMoved) Then
             If lvDirectories.SelectedItems.Count > 0 Then
                 Dim MyList As New List(Of String)
                 For Each LLI As ListViewItem In lvDirectories.SelectedItems
