@@ -81,12 +81,13 @@ Public Class Thread_Search
 	Public Sub WriteNodeList()
 		Dim NewNode As New TreeNode, FoundChild As Boolean
 		_NodesList.Nodes.Clear()
-		' Trim the trailing separator and collapse doubled ones so StartNodeLength matches the
+		' Trim the trailing separator and collapse doubled ones after the first character, so a
+		' share path (\\server\share) keeps its leading pair and StartNodeLength matches the
 		' prefix of each result path.
 		If _MyPath.EndsWith(_SingleSep) Then
 			_MyPath = _MyPath.Substring(0, _MyPath.Length - 1)
 		End If
-		_MyPath = _MyPath.Replace(_DoubleSep, _SingleSep)
+		_MyPath = Left(_MyPath, 1) & Mid(_MyPath, 2).Replace(_DoubleSep, _SingleSep)
 		Dim StartNodeLength As Integer = _MyPath.Length
 		Dim StringList() As String = Split(_MyBasicPath, _SingleSep)
 		Dim Counter As Integer = StringList.Length - 1
