@@ -152,17 +152,19 @@ Public Class Thread_Search
 						Split = MyDir.Split(_SingleSep)
 						ResultNode = MyNode.Nodes.Add(MyDir, Split(Split.Length - 1), 1, 1)
 						If Recursive Then
-							AddNextNodes(ResultNode, , Recursive)
+							If Not AddNextNodes(ResultNode, , Recursive) Then Return False
 						End If
 					Next
 				End If
 			End If
 		Catch ex As Exception
 			ErrorMessage = My.Resources.ErrMsg & vbNewLine & ex.Message & vbNewLine & My.Resources.ErrQuestion
+			' No ends the filling: False goes back up through the recursion.
 			If MsgBox(ErrorMessage, MsgBoxStyle.YesNo, "Add Next Nodes") = MsgBoxResult.No Then
-				Exit Try
+				Return False
 			End If
 		End Try
+		Return True
 	End Function
 
 	Public Sub SearchFiles()
