@@ -169,7 +169,7 @@ Public Class Thread_Search
 
 	Public Sub SearchFiles()
 		' Get the files.
-		_AllFiles = My.Computer.FileSystem.FindInFiles(_MyPath, _MySearchString, True, FileIO.SearchOption.SearchAllSubDirectories)
+		_AllFiles = My.Computer.FileSystem.FindInFiles(_MyPath, _MySearchString, True, _MySearchOption)
 		Application.DoEvents()
 		_IsCompleted = True
 

@@ -89,13 +89,16 @@ Public Class ReportMetaSearchTests
 
     ''' <summary>
     ''' Special search in a folder with a 1.3 B file and a 1.4 M file, "FINDME" in one detail of each;
-    ''' the summary files go to its "out" folder, whose file names are returned.
+    ''' the summary files go to its "out" folder, whose file names are returned. The search keeps to
+    ''' the folder's top level: the 1.4 file in its "sub" folder is not read.
     ''' </summary>
     Private Shared Function Search(ByVal main As f_Main, ByVal text As String, ByVal boxes As DialogAnswerer, ByRef dir As String) As String()
         dir = IO.Path.GetDirectoryName(Ui.TempFile("b13.txt", File13("B", "123456789012", Detail13("A", "4111111111111111", "FINDME", "+", 1),
                                                                         Detail13("A", "4222222222222222", "OTHER", "-", 2))))
         IO.File.WriteAllText(IO.Path.Combine(dir, "m14.txt"), File14("M", "123456789012", Detail14("A", "4333333333333333", "OTHER", "+", 3),
                                                                      Detail14("A", "4444444444444444", "FINDME", "-", 4)))
+        IO.File.WriteAllText(IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(dir, "sub")).FullName, "m14.txt"),
+                             File14("M", "123456789012", Detail14("A", "4555555555555555", "FINDME", "+", 5)))
         My.Settings.PathSpecialSearch = dir
         Dim outDir = IO.Directory.CreateDirectory(IO.Path.Combine(dir, "out")).FullName
         Using dialogs As New FileDialogAnswerer(IO.Path.Combine(outDir, "Summary File"))
