@@ -409,7 +409,7 @@ Public Class c_ReadFiles
       ' It stays hidden until it is needed.
       NewItem.Name = NewItem.Text
       NewItem.Visible = False
-      Return DirectCast(NewTAMARAForm, Form)
+      Return NewTAMARAForm
     Catch ex As Exception
       MyFunctions.ErrMsg(My.Resources.MsgFormNotCreated, "CreateForm")
       Return Nothing
