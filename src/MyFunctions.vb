@@ -248,9 +248,8 @@ Module MyFunctions
 
         Try
 
-            Dim utf8 As Encoding = Encoding.UTF8
             ' Encoding.UTF8 makes the StreamWriter emit a byte order mark, unlike CF_TAMARA.
-            sWriter = New StreamWriter(FileName, False, utf8)
+            sWriter = New StreamWriter(FileName, False, Encoding.UTF8)
 
             'HeaderGrid: HEADER (CSV)
             '-------------------------
@@ -478,8 +477,7 @@ Module MyFunctions
             ' UTF8Encoding(False) writes no byte order mark, so the header record starts at the
             ' first byte of the file.
             Dim MyCoder As New System.Text.UTF8Encoding(False)
-            Dim strFileName As String = FileName
-            writer = New StreamWriter(strFileName, False, MyCoder)
+            writer = New StreamWriter(FileName, False, MyCoder)
             cnt = MyHeaderRow.Cells.Count - 1
 
             For indexi = 1 To cnt
@@ -599,12 +597,8 @@ Module MyFunctions
             Hex(Drawing.Color.Coral.B)
 
 
-        Dim strFileNameXML As String = FileName
-
-
         Dim wriXML As StreamWriter
-        Dim utf8 As Encoding = Encoding.UTF8
-        wriXML = New StreamWriter(strFileNameXML, False, utf8)
+        wriXML = New StreamWriter(FileName, False, Encoding.UTF8)
 
         With wriXML
             .WriteLine("<?xml version=""1.0""?>")
@@ -1946,7 +1940,6 @@ Module MyFunctions
     Public Function PaintMDIGrid(ByVal ParentCtl As Control _
                                  , ByVal MyColor As System.Drawing.Color) As Boolean
         Dim MyCtl As Control
-        Dim DGV As New DataGridView
 
         If MyColor = Drawing.Color.Empty Then
             MyColor = My.Settings.GridColor
@@ -1954,7 +1947,7 @@ Module MyFunctions
 
         If ParentCtl.HasChildren Then
             For Each MyCtl In ParentCtl.Controls
-                If MyCtl.GetType Is DGV.GetType Then
+                If MyCtl.GetType Is GetType(DataGridView) Then
                     With CType(MyCtl, DataGridView)
                         .GridColor = MyColor
                         .ColumnHeadersDefaultCellStyle.BackColor = MyColor
