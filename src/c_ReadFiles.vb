@@ -60,11 +60,11 @@ Public Class c_ReadFiles
   End Sub
 
   Public Function ReadFile() As Boolean
-    Dim ListBox As DataGridView = MyFunctions.RealDataGrid(ListForm, "dgvLogicalFiles")
+    Dim LogicalFilesGrid As DataGridView = MyFunctions.RealDataGrid(ListForm, "dgvLogicalFiles")
     Try
       MainForm.MdiChildren(0).Activate()
       MainForm.ActiveMdiChild.Cursor = Cursors.WaitCursor
-      With ListBox
+      With LogicalFilesGrid
         ' The overview grid is locked while reading and unlocked afterwards, even when the read
         ' fails.
         .SuspendLayout()
@@ -79,7 +79,7 @@ Public Class c_ReadFiles
         MyFunctions.ErrMsg(ex.Message, "Read_Click (inner)")
       End Try
       MainForm.ActiveMdiChild.Cursor = Cursors.Default
-      With ListBox
+      With LogicalFilesGrid
         .Enabled = True
         .ResumeLayout()
       End With
