@@ -449,12 +449,10 @@ Module MyFunctions
         'FORM TOTAL
 
         Dim cnt As Integer = 0
-        Dim DescString As String = ""
         Dim myline As String
         ' Starts at 2 to count the header and trailer lines themselves.
         Dim counti As Integer = 2
         Dim indexi As Integer = 0
-        Dim writestring As String = ""
         Dim DetailGrid, HeaderGrid As DataGridView
         Dim MyHeaderRow As DataGridViewRow
         Dim writer As StreamWriter = Nothing
@@ -3029,7 +3027,6 @@ Module MyFunctions
         ' The buffer holds exactly columnLength bytes. A columnLength of 0 gives an empty buffer
         ' and so an empty result.
         Dim MyByteListMulti(columnLength - 1), MyByteListSingle() As Byte
-        Dim DotNetCounter As Integer
         Dim CurrentStringLength As Integer
         Dim CurrentString As String
 
