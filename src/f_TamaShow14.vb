@@ -128,13 +128,13 @@ Public Class f_TamaShow14
     Private Sub lstDetail_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles lstDetail.RowEnter
         Dim LocFileType As String
         If NormalBehaviour = False Then Exit Sub
-        Dim ReflLower As Boolean
+        Dim RowLoaded As Boolean
         Try
             ' The header grid must have a row 0. If it is empty this throws and is reported, and
             ' the field panel is not loaded.
             LocFileType = lstHeader.Rows(0).Cells("FILE_TYPE").Value.ToString
-            ReflLower = LoadSDRow(e.RowIndex, lstServiceDescription, lstDetail, GridColor, Me.Name, LocFileType)
-            If Not ReflLower Then
+            RowLoaded = LoadSDRow(e.RowIndex, lstServiceDescription, lstDetail, GridColor, Me.Name, LocFileType)
+            If Not RowLoaded Then
                 Exit Sub
             End If
         Catch ex As System.Exception
