@@ -210,21 +210,21 @@ Public Class f_TamaShow14
         If StatusLabelMain.Text = "..." Then Exit Sub
 
         tmp = lstServiceDescription.CurrentCell
-        ' Only the value column (FldValue) is validated. Cell 4 of the row gives the record type,
+        ' Only the value column (FldValue) is validated. Cell 4 of the row gives the field type,
         ' taken as its first character.
         If tmp.OwningColumn.Index = 6 Then
-            Dim RecordType As Char
+            Dim FieldType As Char
             Dim MyMaxLen As Integer
-            RecordType = CChar(lstServiceDescription.CurrentRow.Cells(4).Value)
+            FieldType = CChar(lstServiceDescription.CurrentRow.Cells(4).Value)
             MyMaxLen = tmp.MaxInputLength
-            ValidationOnly(tmp, RecordType, MyMaxLen)
+            ValidationOnly(tmp, FieldType, MyMaxLen)
         End If
     End Sub
 
     Private Sub lstServiceDescription_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstServiceDescription.Leave
         Dim tmpObj As New Object
         Dim tmp As DataGridViewTextBoxCell
-        Dim RecordType As Char
+        Dim FieldType As Char
         Dim MyMaxLen As Integer
         Try
 
@@ -236,9 +236,9 @@ Public Class f_TamaShow14
                         ' The edit is committed first so that the typed value, not the old one, is
                         ' validated and passed to CheckLine.
                         .EndEdit()
-                        RecordType = CChar(lstServiceDescription.CurrentRow.Cells(4).Value)
+                        FieldType = CChar(lstServiceDescription.CurrentRow.Cells(4).Value)
                         MyMaxLen = tmp.MaxInputLength
-                        ValidationOnly(tmp, RecordType, MyMaxLen)
+                        ValidationOnly(tmp, FieldType, MyMaxLen)
                     End If
                     CheckLine(lstDetail, lstServiceDescription)
 
