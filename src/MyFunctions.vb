@@ -1997,20 +1997,19 @@ Module MyFunctions
         Dim IsTAM As Boolean = False
         Dim AllFileList As New List(Of String)
 
-        'Found lines (my1, my2, my3 / my1t, my2t, my3t) and their file names
-        '(my1c, my2c, my3c / my4c, my5c, my6c) per file type for version 1.3 / 1.4
-        Dim my1 As New System.Text.StringBuilder
-        Dim my1t As New System.Text.StringBuilder
-        Dim my2 As New System.Text.StringBuilder
-        Dim my2t As New System.Text.StringBuilder
-        Dim my3 As New System.Text.StringBuilder
-        Dim my3t As New System.Text.StringBuilder
-        Dim my1c As New System.Text.StringBuilder
-        Dim my4c As New System.Text.StringBuilder
-        Dim my2c As New System.Text.StringBuilder
-        Dim my5c As New System.Text.StringBuilder
-        Dim my3c As New System.Text.StringBuilder
-        Dim my6c As New System.Text.StringBuilder
+        'Found lines and their file names per file type for version 1.3 / 1.4
+        Dim Lines13B As New System.Text.StringBuilder
+        Dim Lines14B As New System.Text.StringBuilder
+        Dim Lines13N As New System.Text.StringBuilder
+        Dim Lines14M As New System.Text.StringBuilder
+        Dim Lines13E As New System.Text.StringBuilder
+        Dim Lines14E As New System.Text.StringBuilder
+        Dim Files13B As New System.Text.StringBuilder
+        Dim Files14B As New System.Text.StringBuilder
+        Dim Files13N As New System.Text.StringBuilder
+        Dim Files14M As New System.Text.StringBuilder
+        Dim Files13E As New System.Text.StringBuilder
+        Dim Files14E As New System.Text.StringBuilder
 
 
         MainForm.Tag = ""
@@ -2131,10 +2130,10 @@ Module MyFunctions
             'Initialize 
             '------------
 
-            Dim HeaderSub As StringBuilder = my1
-            ' HeaderSub collects the matching detail lines and BodySub the matching file names for
-            ' the current file type. Both are repointed at every header line.
-            Dim BodySub As StringBuilder = my2c
+            Dim FoundLines As StringBuilder = Lines13B
+            ' FoundLines collects the matching detail lines and FoundFiles the matching file names
+            ' for the current file type. Both are repointed at every header line.
+            Dim FoundFiles As StringBuilder = Files13N
 
             MyBlinker.StopBlink()
             ListForm.Activate()
@@ -2162,31 +2161,31 @@ Module MyFunctions
 
                                     Select Case CurrentLine.Substring(21, 1)
                                         Case "B"
-                                            HeaderSub = my1
-                                            BodySub = my1c
+                                            FoundLines = Lines13B
+                                            FoundFiles = Files13B
 
                                         Case "N"
-                                            HeaderSub = my2
-                                            BodySub = my2c
+                                            FoundLines = Lines13N
+                                            FoundFiles = Files13N
 
                                         Case "E"
-                                            HeaderSub = my3
-                                            BodySub = my3c
+                                            FoundLines = Lines13E
+                                            FoundFiles = Files13E
                                     End Select
 
                                 ElseIf CurrentLine.Substring(22, 5) = "V01.4" Then
                                     Select Case CurrentLine.Substring(1, 1)
                                         Case "B"
-                                            HeaderSub = my1t
-                                            BodySub = my4c
+                                            FoundLines = Lines14B
+                                            FoundFiles = Files14B
 
                                         Case "M"
-                                            HeaderSub = my2t
-                                            BodySub = my5c
+                                            FoundLines = Lines14M
+                                            FoundFiles = Files14M
 
                                         Case "E"
-                                            HeaderSub = my3t
-                                            BodySub = my6c
+                                            FoundLines = Lines14E
+                                            FoundFiles = Files14E
                                     End Select
                                 Else : IsTAM = False
                                 End If
@@ -2201,8 +2200,8 @@ Module MyFunctions
 
                                     'Copy Content
                                     '---------------
-                                    HeaderSub.AppendLine(CurrentLine)
-                                    BodySub.AppendLine("Filename=" & CurrentFile)
+                                    FoundLines.AppendLine(CurrentLine)
+                                    FoundFiles.AppendLine("Filename=" & CurrentFile)
 
                                 End If
 
@@ -2242,32 +2241,32 @@ Module MyFunctions
 
         'WRITE ROUTINE
 
-        If my1.Length > 0 Then
+        If Lines13B.Length > 0 Then
             ' One pair of summary files is written per non-empty buffer. The header literal
             ' becomes the first line of each .tamara file.
             WriteSummaryFile(OutFile, "B"c, "H00000000000000000000BV01.30XX " _
-                             , "13", my1.ToString, my1c.ToString)
+                             , "13", Lines13B.ToString, Files13B.ToString)
         End If
-        If my2.Length > 0 Then
+        If Lines13N.Length > 0 Then
             WriteSummaryFile(OutFile, "M"c, "H00000000000000000000NV01.30XX " _
-                             , "13", my2.ToString, my2c.ToString)
+                             , "13", Lines13N.ToString, Files13N.ToString)
         End If
-        If my3.Length > 0 Then
+        If Lines13E.Length > 0 Then
             WriteSummaryFile(OutFile, "E"c, "H00000000000000000000EV01.30XX " _
-                             , "13", my3.ToString, my3c.ToString)
+                             , "13", Lines13E.ToString, Files13E.ToString)
         End If
 
-        If my1t.Length > 0 Then
+        If Lines14B.Length > 0 Then
             WriteSummaryFile(OutFile, "B"c, "HB00000000000000000000V01.40    XX LASG000TPXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXX" _
-                             , "14", my1t.ToString, my4c.ToString)
+                             , "14", Lines14B.ToString, Files14B.ToString)
         End If
-        If my2t.Length > 0 Then
+        If Lines14M.Length > 0 Then
             WriteSummaryFile(OutFile, "M"c, "HM00000000000000000000V01.40    XX LASG000TPXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXX" _
-                             , "14", my2t.ToString, my5c.ToString)
+                             , "14", Lines14M.ToString, Files14M.ToString)
         End If
-        If my3t.Length > 0 Then
+        If Lines14E.Length > 0 Then
             WriteSummaryFile(OutFile, "E"c, "HE00000000000000000000V01.40    XX LASG000TPXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXXX" _
-                             , "14", my3t.ToString, my6c.ToString)
+                             , "14", Lines14E.ToString, Files14E.ToString)
         End If
 
 
