@@ -279,7 +279,7 @@ FineOK:
     End Sub
 
     Private Sub btnAutoGenerate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAutoGenerate.Click
-        Dim Chip As Integer
+        Dim SerialColumn As Integer
         Dim LineNumber As Integer
         Dim GridRow As DataGridViewRow
         Dim MyCompleteString As New StringBuilder(32)
@@ -289,9 +289,9 @@ FineOK:
         Me.Cursor = Cursors.WaitCursor
         ' Serial column index is 9 in f_TamaShow14 and 45 (TransactionCode) in other views.
         If MyForm.Name = "f_TamaShow14" Then
-            Chip = 9
+            SerialColumn = 9
         Else
-            Chip = 45
+            SerialColumn = 45
         End If
 
         With MyCompleteString
@@ -303,7 +303,7 @@ FineOK:
             ' Line numbers are left-padded with X to 8 characters, so row 7 ends in "XXXXXXX7" and
             ' the whole serial is 32 characters, the buffer's initial capacity.
             MyCompleteString.Append(LineNumber.ToString.PadLeft(8, "X"c))
-            GridRow.Cells(Chip).Value = MyCompleteString.ToString
+            GridRow.Cells(SerialColumn).Value = MyCompleteString.ToString
             ' Cuts the buffer back to its 24-character prefix ("TAMARASERIAL" is 12, yyMMdd 6,
             ' HHmmss 6), so every row shares one timestamp and only the line suffix changes.
             MyCompleteString.Length = 24
@@ -457,7 +457,7 @@ FineOK:
 
     Private Sub btnReverseSign_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnReverseSign.Click
         RefillForWindowInFront() ' before the sign column is read from the grid
-        Dim ByPassKey As Integer = 0
+        Dim SignColumn As Integer = 0
         Dim CName As String = MyGrid.Columns(9).HeaderText
         Dim ReferenceString As String = "+/-"
         Dim CharSign As String
@@ -468,18 +468,18 @@ FineOK:
             ' A "+/-" header on the tenth column means the sign sits in column 9, otherwise in
             ' column 11.
             If CName.StartsWith(ReferenceString) Then
-                ByPassKey = 9
+                SignColumn = 9
             Else
-                ByPassKey = 11
+                SignColumn = 11
             End If
 
             For Each MyRow In MyGrid.Rows
-                CharSign = MyRow.Cells(ByPassKey).Value.ToString
+                CharSign = MyRow.Cells(SignColumn).Value.ToString
                 ' Only exact "+" and "-" are flipped. Any other value is left as it is.
                 If CharSign = "+" Then
-                    MyRow.Cells(ByPassKey).Value = "-"
+                    MyRow.Cells(SignColumn).Value = "-"
                 ElseIf CharSign = "-" Then
-                    MyRow.Cells(ByPassKey).Value = "+"
+                    MyRow.Cells(SignColumn).Value = "+"
                 End If
             Next
 
