@@ -168,25 +168,25 @@ Public Class f_USLCC_Matching
         Dim ht As DataGridView.HitTestInfo
         Dim r As Integer
         Dim memLine As MemoLine
-        Dim TAMRow As Integer
+        Dim PICTRow As Integer
         ' This is the dgvTAM row index passed to DoDragDrop in dgvTAM_MouseDown.
         r = CInt(e.Data.GetData("System.Int32", True))
         Try
             pt = dgvPICT.PointToClient(New Point(e.X, e.Y))
             ht = dgvPICT.HitTest(pt.X, pt.Y)
-            TAMRow = ht.RowIndex
-            If (dgvPICT.Rows(TAMRow).DefaultCellStyle.BackColor = My.Settings.MatchMarkerColor) Then
+            PICTRow = ht.RowIndex
+            If (dgvPICT.Rows(PICTRow).DefaultCellStyle.BackColor = My.Settings.MatchMarkerColor) Then
                 Beep()
             Else
                 ' Keep the PICT key as it was before it is overwritten, so UndoMemo can put it
                 ' back.
-                memLine = New MemoLine(r, TAMRow, CStr(dgvPICT.Rows(TAMRow).Cells("KeyColumn").Value))
+                memLine = New MemoLine(r, PICTRow, CStr(dgvPICT.Rows(PICTRow).Cells("KeyColumn").Value))
                 MemoList.Add(memLine)
                 With dgvPICT
                     ' Copying the Tamara key into the PICT row is what pairs the two rows by hand.
                     ' The next Match run finds them as equal keys.
-                    .Rows(TAMRow).Cells("KeyColumn").Value = dgvTAM.Rows(r).Cells("KeyColumn").Value
-                    .Rows(TAMRow).DefaultCellStyle.BackColor = My.Settings.MatchMarkerColor
+                    .Rows(PICTRow).Cells("KeyColumn").Value = dgvTAM.Rows(r).Cells("KeyColumn").Value
+                    .Rows(PICTRow).DefaultCellStyle.BackColor = My.Settings.MatchMarkerColor
                     dgvTAM.Rows(r).DefaultCellStyle.BackColor = My.Settings.MatchMarkerColor
                 End With
                 ManualMarks = True
@@ -359,11 +359,11 @@ Public Class f_USLCC_Matching
     Private mS3 As Integer
 
     Private Sub tsbtnUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnUndo.Click
-        Dim [iN] As Integer
+        Dim UndoneCount As Integer
         ' The count is taken before UndoMemo clears the list.
-        [iN] = MemoList.Count
+        UndoneCount = MemoList.Count
         If UndoMemo() Then
-            tsStatusLabel.Text = String.Format(My.Resources.MsgChangesUndone, [iN])
+            tsStatusLabel.Text = String.Format(My.Resources.MsgChangesUndone, UndoneCount)
         End If
     End Sub
 
