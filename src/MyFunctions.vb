@@ -2704,7 +2704,7 @@ Module MyFunctions
         Dim index As Integer
         Dim MyDirection As ListSortDirection = ListSortDirection.Ascending
         Dim MyIndexListV2 As New List(Of Int32)
-        Dim SortColumnName As DataGridViewColumn
+        Dim SortColumn As DataGridViewColumn
 
         'Suspend TAMDataview
         '--------------------
@@ -2755,9 +2755,9 @@ Module MyFunctions
                 With ListForm.dgvLogicalFiles
 
                     If Not .SortedColumn Is Nothing Then
-                        SortColumnName = .SortedColumn
+                        SortColumn = .SortedColumn
                     Else
-                        SortColumnName = .Columns(0)
+                        SortColumn = .Columns(0)
                     End If
                     If .SortOrder = SortOrder.Descending Then
                         MyDirection = ListSortDirection.Descending
@@ -2809,7 +2809,7 @@ Module MyFunctions
             End Try
 
             Try
-                ListForm.dgvLogicalFiles.Sort(SortColumnName, MyDirection)
+                ListForm.dgvLogicalFiles.Sort(SortColumn, MyDirection)
             Catch ex As Exception
                 ErrMsg(ex.Message, "ClearForms (4)")
             End Try
