@@ -200,7 +200,7 @@ Public Class f_Main
                                     ' The row count is updated after every single removal.
                                     For Each i As DataGridViewRow In MyGrid.SelectedRows
                                         MyGrid.Rows.Remove(i)
-                                        UpdateRowCount(ActiveCtrl.FindForm, DirectCast(ActiveCtrl, DataGridView).Rows.Count, ListForm)
+                                        UpdateRowCount(ActiveCtrl.FindForm, MyGrid.Rows.Count, ListForm)
                                     Next
                                 Else
                                     ' In the logical files grid, Delete clears the whole file list
@@ -659,7 +659,7 @@ Public Class f_Main
                                                 ' header ID.
                                                 MyHeadLen = MyLine.IndexOf(MySearch) + MySearch.Length
 
-                                                MySearch = Trim(MyLine.Substring(MyHeadLen).ToString)
+                                                MySearch = Trim(MyLine.Substring(MyHeadLen))
 
                                                 If MyPID.Contains(MySearch) Then
 
@@ -1044,7 +1044,7 @@ Public Class f_Main
 
         With MyFunctions.RealDataGrid(ActiveMdiChild, "lstDetail")
             With .Columns(3)
-                If CBool(.Frozen) Then
+                If .Frozen Then
                     .Frozen = False
                     .DividerWidth = 0
                 Else
