@@ -490,7 +490,7 @@ Public Class f_Main
         Dim MyRep As New OpenFileDialog
         Dim MyLineCount As Integer = 0
         Dim MyFilePath As String = ""
-        Dim MyLanguage As String = ""
+        Dim MyReportCode As String = ""
         Dim MySearch As String = ""
         Dim MyHeadLen As Integer = 0
         Dim Sprache As Char = "E"
@@ -564,15 +564,15 @@ Public Class f_Main
                                             ' against FILE_TYPE below.
                                             If MyLine.Contains("TM-MA") Then
 
-                                                MyLanguage = "M"
+                                                MyReportCode = "M"
 
                                             ElseIf MyLine.Contains("TMBSP") Then
 
-                                                MyLanguage = "B"
+                                                MyReportCode = "B"
 
                                             Else
 
-                                                MyLanguage = "E"
+                                                MyReportCode = "E"
 
                                             End If
 
@@ -619,11 +619,11 @@ Public Class f_Main
                                 ' report code "M". Anything else ends the check through Exit Try.
                                 Select Case LISTHeader.Rows(0).Cells("FILE_TYPE").Value.ToString
 
-                                    Case MyLanguage
+                                    Case MyReportCode
 
                                     Case "N"
 
-                                        If MyLanguage <> "M" Then
+                                        If MyReportCode <> "M" Then
 
                                             MsgBox("Wrong Format")
                                             Exit Try
@@ -814,7 +814,7 @@ Public Class f_Main
                                     Dim LineArray() As String = Strings.Split(MyLine.Trim, " ")
                                     Dim FindCol As Boolean = False
                                     Dim MySpalte As Integer = 0
-                                    Dim Spaltef As Integer
+                                    Dim MyRowIndex As Integer
 
                                     ' The first non-empty token is the record number, the second
                                     ' the field number. Record n addresses row n - 2, e.g. record
@@ -822,7 +822,7 @@ Public Class f_Main
                                     For a As Integer = 0 To LineArray.Length - 1
                                         If Not String.IsNullOrEmpty(LineArray(a)) Then
                                             If Not FindCol Then
-                                                Spaltef = CInt(Val(LineArray(a))) - 2
+                                                MyRowIndex = CInt(Val(LineArray(a))) - 2
                                                 FindCol = True
                                             Else
                                                 MySpalte = CInt(Val(LineArray(a)))
@@ -846,8 +846,8 @@ Public Class f_Main
                                         MySpalte += bOffset
                                     End If
 
-                                    MyDetail.Rows(Spaltef).Cells(0).Style.BackColor = Color.PowderBlue
-                                    Dim MyCell As DataGridViewCell = MyDetail.Rows(Spaltef).Cells(MySpalte)
+                                    MyDetail.Rows(MyRowIndex).Cells(0).Style.BackColor = Color.PowderBlue
+                                    Dim MyCell As DataGridViewCell = MyDetail.Rows(MyRowIndex).Cells(MySpalte)
 
                                     MyCell.Style.BackColor = Color.Orange
 
@@ -946,17 +946,17 @@ Public Class f_Main
                             ' Only the first non-empty token is used. It is the record number,
                             ' mapped to row n - 2 as in CheckReport_DBI.
                             Dim LineArray() As String = Strings.Split(MyLine, " ")
-                            Dim Spaltef As Integer
+                            Dim MyRowIndex As Integer
 
                             For a As Integer = 0 To LineArray.Length
                                 If Not String.IsNullOrEmpty(LineArray(a)) Then
-                                    Spaltef = CInt(Val(LineArray(a))) - 2
+                                    MyRowIndex = CInt(Val(LineArray(a))) - 2
                                     Exit For
                                 End If
                             Next
 
                             ' The loop variable is the class field MyCell.
-                            For Each MyCell In MyDetail.Rows.Item(Spaltef).Cells
+                            For Each MyCell In MyDetail.Rows.Item(MyRowIndex).Cells
 
                                 With MyCell.Style
                                     .ForeColor = Color.Gray
@@ -965,7 +965,7 @@ Public Class f_Main
 
                                 ' This is set inside the loop, so column 0 ends PowderBlue over
                                 ' the coral set for it.
-                                MyDetail.Rows(Spaltef).Cells(0).Style.BackColor = Color.PowderBlue
+                                MyDetail.Rows(MyRowIndex).Cells(0).Style.BackColor = Color.PowderBlue
 
                             Next
 
@@ -1261,22 +1261,22 @@ Nauvadis:
     ''' </summary>
     Private Sub tsbtnDisableCorrections_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbtnDisableCorrections.Click
 
-        Dim MyPort As Boolean
+        Dim MyCorrectionStatus As Boolean
 
         If Not TAMForms.Contains(ActiveMdiChild) Then Exit Sub
 
         If IsNothing(tsbtnDisableCorrections.Image) Then
-            MyPort = False
+            MyCorrectionStatus = False
             tsbtnDisableCorrections.Image = My.Resources.check
         Else
-            MyPort = True
+            MyCorrectionStatus = True
             tsbtnDisableCorrections.Image = Nothing
         End If
 
         If ActiveMdiChild.Name = "f_TamaShow13" Then
-            DirectCast(ActiveMdiChild, f_TamaShow13).CorrectionStatus = MyPort
+            DirectCast(ActiveMdiChild, f_TamaShow13).CorrectionStatus = MyCorrectionStatus
         Else
-            DirectCast(ActiveMdiChild, f_TamaShow14).CorrectionStatus = MyPort
+            DirectCast(ActiveMdiChild, f_TamaShow14).CorrectionStatus = MyCorrectionStatus
         End If
 
     End Sub
@@ -1317,7 +1317,7 @@ Nauvadis:
     ''' </summary>
     ' Mono shows the MDI children (the file list) only after Load, which then comes in front of
     ' the record windows read here; Shown comes after them.
-    Private Sub f_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub f_Main_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
         If My.Application.CommandLineArgs.Count > 0 Then
 
