@@ -155,7 +155,6 @@ Public Class f_FilesList
                 FilesToRead = CType(e.Data.GetData(GetType(List(Of String))), List(Of String))
                 FilesCount = FilesToRead.Count
 
-                Dim PartArray() As String = Split(FilesToRead(0), MySep)
                 ' This stores the whole first item, whether it is a file or a folder.
                 My.Settings.PathRead = FilesToRead(0).Substring(0, FilesToRead(0).Length)
 
@@ -293,7 +292,6 @@ Public Class f_FilesList
             MyStreamReader.Close()
             ' Every space is shown as Chr(183), so blank padding in the lines becomes visible.
             MyString = MyString.Replace(" "c, Chr(183))
-            Dim strSplit() As String = Split(MyString, vbLf)
             Dim FormChild As New f_OriginalShow(MyString, CInt(MyRow.Cells(1).Value))
 
             FormChild.Text = MyRow.Cells(8).Value.ToString & MyRow.Cells(6).Value.ToString
