@@ -145,7 +145,7 @@ Public Class f_OpenFile
             For Each SoD As String In tsDrives.Items
                 ' Drive entries look like "C:\[Label]", so the first letter of the path picks the
                 ' drive.
-                If SoD.ToString.StartsWith(MyPath.Substring(0, 1).ToUpper) Then
+                If SoD.StartsWith(MyPath.Substring(0, 1).ToUpper) Then
                     'Laufwerk anwählen
                     With tsDrives
                         .SelectedItem = SoD
@@ -319,7 +319,7 @@ Public Class f_OpenFile
                 Dim MyName As String = MyDir.Substring(MyCurrentDir.Length)
                 ' The key is the full path and the text is only the name. Image index 1 marks a
                 ' folder; OpenOrShow treats any index above 1 as a file.
-                lvDirectories.Items.Add(MyDir.ToString, MyName, 1)
+                lvDirectories.Items.Add(MyDir, MyName, 1)
             Next
             With lvDirectories
                 If .Items.Count > 0 Then
@@ -355,11 +355,11 @@ ExitDirs:
                 Dim MyName As String = MyDir.Substring(MyCurrentDir.Length)
                 'Replay-Datei
                 If MyName.Contains("MA_RECORD") Or MyName.Contains("BSP_RECORD") Or MyName.Contains("EN_RECORD") Then
-                    lvDirectories.Items.Add(MyDir.ToString, MyName, 3)
+                    lvDirectories.Items.Add(MyDir, MyName, 3)
                 ElseIf MyName.Contains(".lnk") Then
                     'Keine Verknüpfungen Anzeigen
                 Else
-                    lvDirectories.Items.Add(MyDir.ToString, MyName, 2)
+                    lvDirectories.Items.Add(MyDir, MyName, 2)
                 End If
             Next
             lvDirectories.Sort()
