@@ -48,8 +48,8 @@ Public Class f_OpenFile
             End If
         Next
         'Alle Laufwerke anzeigen
-        Dim dirs As DriveInfo() = DriveInfo.GetDrives()
-        For Each diN As DriveInfo In dirs
+        Dim drives As DriveInfo() = DriveInfo.GetDrives()
+        For Each diN As DriveInfo In drives
             Try
                 ' IsReady skips drives with no usable volume. A failure on one drive is caught, so
                 ' the other drives are still listed.
