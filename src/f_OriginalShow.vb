@@ -38,7 +38,7 @@ Public Class f_OriginalShow
         Dim STEP_DataLines As Integer = 0
         Dim STEP_Start As Integer = 0
         Dim STEP_Length As Integer = 0
-        Dim LineLength As Integer = 0
+        Dim HeaderLinesSeen As Integer = 0
 
         Dim TextHandle As IntPtr = txtRichText.Handle 'Mono drops the colours set before the box has its handle.
         txtRichText.Text = OriginalFile.Replace(vbCrLf, vbLf) 'Mono keeps CR LF as two characters, Windows' RichTextBox as one.
@@ -46,10 +46,10 @@ Public Class f_OriginalShow
         For I = 0 To InternCount
             Dim MyLine As String = txtRichText.Lines(I)
             If MyLine.StartsWith("H") And STEP_Length = 0 Then
-                LineLength = LineLength + 1
-                ' LineLength counts the header lines seen, so HeaderCount is 1-based: 2 picks the
+                HeaderLinesSeen = HeaderLinesSeen + 1
+                ' HeaderLinesSeen counts the header lines seen, so HeaderCount is 1-based: 2 picks the
                 ' second "H" line. With no match STEP_Length stays 0 and nothing is marked.
-                If LineLength = OriginalCount Then
+                If HeaderLinesSeen = OriginalCount Then
                     STEP_Start = STEP_DataLines
                     ' The +1 counts the single line-break character RichTextBox keeps between
                     ' lines, so offsets match positions in Text. A 20-character header gives a
