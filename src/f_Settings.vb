@@ -53,7 +53,7 @@ Public Class f_Settings
 
             Dim ExistingNames() As String = Microsoft.Win32.Registry.ClassesRoot.GetSubKeyNames
 
-            'Phase 1: Remove all *_auto_file keys
+            'Remove all *_auto_file keys
 
             For Each MyExt As String In MyExts
                 Try
