@@ -439,8 +439,8 @@ Public Class Thread_Filter
         Dim newVal As String
         Dim subStr() As String
         Dim newNum As Integer
-        Dim hiNum As Integer
-        Dim hiArray As New List(Of Integer)
+        Dim lowNum As Integer
+        Dim lowArray As New List(Of Integer)
         Dim newStr As String
         Dim old_val As String
         Dim SB_val As New StringBuilder
@@ -454,7 +454,7 @@ Public Class Thread_Filter
 
             subStr = Split(FilterListColsVals.Item(0), "|")
             oldKey = subStr(0)
-            hiNum = subStr(2)
+            lowNum = subStr(2)
 
             For Each newStr In FilterListColsVals
                 subStr = Split(newStr, "|")
@@ -463,27 +463,27 @@ Public Class Thread_Filter
                 newNum = subStr(2)
                 If oldKey = newKey And newKey <> "||0" Then
                     SB_val.Append(vbLf & newVal & vbLf)
-                    If newNum < hiNum Then
-                        hiNum = newNum
+                    If newNum < lowNum Then
+                        lowNum = newNum
                     End If
                 Else
-                    TMP.Add(oldKey & "|" & SB_val.ToString & "|" & hiNum)
-                    hiArray.Add(hiNum)
+                    TMP.Add(oldKey & "|" & SB_val.ToString & "|" & lowNum)
+                    lowArray.Add(lowNum)
                     SB_val.Length = 0
                     oldKey = newKey
-                    hiNum = newNum
+                    lowNum = newNum
                     SB_val.Append(vbLf & newVal & vbLf)
                 End If
             Next
 
-            hiArray.Sort()
+            lowArray.Sort()
 
             FilterListFinal.Clear()
-            For Each hiNum In hiArray
+            For Each lowNum In lowArray
                 For Each old_val In TMP
                     subStr = Split(old_val, "|")
                     newNum = CInt(subStr(2))
-                    If newNum = hiNum Then
+                    If newNum = lowNum Then
                         FilterListFinal.Add(old_val)
                         Exit For
                     End If
