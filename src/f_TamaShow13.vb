@@ -231,8 +231,8 @@ Partial Public Class f_TamaShow13
 
         Dim iMovementx As Int16 = Me.MousePoint.X - iCurrentPointx
         Dim iMovementy As Int16 = Me.MousePoint.Y - iCurrentPointy
-        Dim scrollX As Boolean = False
-        Dim scrollY As Boolean = False
+        Dim movedX As Boolean = False
+        Dim movedY As Boolean = False
 
         If iMovementx < 0 Then
             iMovementx = iMovementx * -1
@@ -244,17 +244,17 @@ Partial Public Class f_TamaShow13
         ' Movement of more than 10 pixels on either axis from MousePoint counts as a drag. Both
         ' points are in screen coordinates.
         If iMovementx > 10 Then
-            scrollX = True
+            movedX = True
         End If
         If iMovementy > 10 Then
-            scrollY = True
+            movedY = True
         End If
 
         Dim objRow As DataGridViewRow
         Dim Rows As List(Of DataGridViewRow)
 
         If Me.MouseIsDown Then
-            If scrollX Or scrollY Then
+            If movedX Or movedY Then
                 If e.Location.X > 0 And e.Location.X < lstDetail.RowHeadersWidth Then
                     Rows = New List(Of DataGridViewRow)
                     For Each objRow In lstDetail.SelectedRows()
@@ -382,7 +382,6 @@ Partial Public Class f_TamaShow13
 
     Private Sub lstServiceDescription_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstServiceDescription.Leave
         Dim iCell As DataGridViewTextBoxCell
-        Dim WaitObj As New Object()
         Dim Caract As Char
         Dim maxLength As Integer
 
