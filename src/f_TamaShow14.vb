@@ -222,7 +222,6 @@ Public Class f_TamaShow14
     End Sub
 
     Private Sub lstServiceDescription_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstServiceDescription.Leave
-        Dim tmpObj As New Object
         Dim tmp As DataGridViewTextBoxCell
         Dim FieldType As Char
         Dim MyMaxLen As Integer
