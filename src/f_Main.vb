@@ -1116,8 +1116,8 @@ Public Class f_Main
                     If MyMetaFileName <> "TAMARA Metafile" Then
                         MsgBox(My.Resources.MsgNoMetaFile, MsgBoxStyle.Exclamation, "Meta File")
                         MyMetaFile.Dispose()
-                        ' Jumping to Nauvadis skips the idle message box below.
-                        GoTo Nauvadis
+                        ' Jumping to ResetCursor skips the idle message box below.
+                        GoTo ResetCursor
                     End If
 
                     Dim MyListDetailMeta As DataGridView = RealDataGrid(ActiveMdiChild, "lstDetail")
@@ -1132,7 +1132,7 @@ Public Class f_Main
 
                     If MyFileNameList.Count <> MyListDetailMeta.Rows.Count Then
                         MsgBox(My.Resources.MsgMetaFileRowCount, MsgBoxStyle.Critical, "Meta File")
-                        GoTo Nauvadis
+                        GoTo ResetCursor
                     End If
 
                     Dim MyCount As Integer = 0
@@ -1154,7 +1154,7 @@ Public Class f_Main
 
         End Try
 
-Nauvadis:
+ResetCursor:
 
         Cursor = Cursors.Default
 
