@@ -259,11 +259,11 @@ Public Class f_OpenFile
                 ' Collapse doubled separators that remain after the trailing one is removed.
                 MyCurrentDir = MyCurrentDir.Replace(MySep & MySep, MySep)
             End If
-            Dim MyGS() As String = Split(MyCurrentDir, MySep)
-            If MyGS.Length > 1 Then
+            Dim MyPathParts() As String = Split(MyCurrentDir, MySep)
+            If MyPathParts.Length > 1 Then
                 ' Cut the last segment but keep its leading separator. Example: "C:\A\B\" becomes
                 ' "C:\A\B", splits to {"C:", "A", "B"} and gives "C:\A\".
-                MyCurrentDir = MyCurrentDir.Substring(0, MyCurrentDir.Length - MyGS(MyGS.Length - 1).Length)
+                MyCurrentDir = MyCurrentDir.Substring(0, MyCurrentDir.Length - MyPathParts(MyPathParts.Length - 1).Length)
                 ShowDirsAndFiles(MyCurrentDir)
             Else
                 'Wieder auf ganz oben kommen, dann muss noch ein MySep hinten hin. (C:\ z.B.)
@@ -282,8 +282,8 @@ Public Class f_OpenFile
         Dim MyDirList As New List(Of String)
         If Not MyDir.EndsWith(MySep) Then MyDir &= MySep
         'Mit der ThreadKlasse die intensiven Sucharbeiten übernehmen lassn.
-        Dim TheadSearch As New Thread_Search(MyDir, FileIO.SearchOption.SearchTopLevelOnly, "*.*", MySep)
-        Dim MyThread As New Thread(AddressOf TheadSearch.SearchDir)
+        Dim ThreadSearch As New Thread_Search(MyDir, FileIO.SearchOption.SearchTopLevelOnly, "*.*", MySep)
+        Dim MyThread As New Thread(AddressOf ThreadSearch.SearchDir)
         MyThread.Start()
         Me.Cursor = Cursors.WaitCursor
         Try
@@ -299,12 +299,12 @@ Public Class f_OpenFile
                     GoTo ExitDirs
                 End If
                 ' A folder that cannot be listed stays unopened; SearchDir has told why.
-                If TheadSearch.IsError Then GoTo ExitDirse
-                If TheadSearch.IsCompleted Then
-                    MyDirs = TheadSearch.ResultSet
+                If ThreadSearch.IsError Then GoTo ExitDirsAndFiles
+                If ThreadSearch.IsCompleted Then
+                    MyDirs = ThreadSearch.ResultSet
                     ' Reset because the same Thread_Search object is reused for the file search
                     ' below. Otherwise the second loop would see the old flag and finish at once.
-                    TheadSearch.IsCompleted = False
+                    ThreadSearch.IsCompleted = False
                     Exit Do
                 End If
             Loop
@@ -331,7 +331,7 @@ Public Class f_OpenFile
             MsgBox(ex.Message)
         End Try
 ExitDirs:
-        MyThread = New Thread(AddressOf TheadSearch.SearchFilesTopOnly)
+        MyThread = New Thread(AddressOf ThreadSearch.SearchFilesTopOnly)
         MyThread.Start()
         Try
             Do
@@ -339,11 +339,11 @@ ExitDirs:
                 If Me.Tag.ToString = "ESC" AndAlso MyThread.ThreadState = System.Threading.ThreadState.Running Then
                     MyThread.Abort()
                     Me.Tag = ""
-                    GoTo ExitDirse
+                    GoTo ExitDirsAndFiles
                 End If
-                If TheadSearch.IsCompleted Then
-                    MyDirs = TheadSearch.AllFiles
-                    TheadSearch.IsCompleted = False
+                If ThreadSearch.IsCompleted Then
+                    MyDirs = ThreadSearch.AllFiles
+                    ThreadSearch.IsCompleted = False
                     Exit Do
                 End If
             Loop
@@ -366,7 +366,7 @@ ExitDirs:
         Catch ex As Exception
             ErrMsg(ex.Message, "ShowDirsAndFiles")
         End Try
-ExitDirse:
+ExitDirsAndFiles:
         Me.Cursor = Cursors.Default
     End Sub
 
