@@ -40,11 +40,11 @@ Public Class f_Settings
         Dim MyMessage As String = "Do you wish to connect the five file extensions " & Chr(34) + vbNewLine + My.Settings.FileExtensions + Chr(34) + "  to Tamara?"
 
         Dim MySubKey As String
-        Dim MyFinalClass As String
+        Dim MyOpenCommand As String
 
         ' The running program's path is quoted because it may contain spaces, and "%1" stands for
         ' the opened file.
-        MyFinalClass = """" & Application.ExecutablePath & """ ""%1"""
+        MyOpenCommand = """" & Application.ExecutablePath & """ ""%1"""
 
         MySubKey = "HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Explorer\FileExts\"
         If MsgBox(MyMessage, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
@@ -84,7 +84,7 @@ Public Class f_Settings
                     ' is written.
                     Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(MyWholeSubKey).Close()
                     Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(MyWholeSubKey, True).Close()
-                    My.Computer.Registry.SetValue("HKEY_CLASSES_ROOT\" + MyWholeSubKey, "", MyFinalClass, Microsoft.Win32.RegistryValueKind.String)
+                    My.Computer.Registry.SetValue("HKEY_CLASSES_ROOT\" + MyWholeSubKey, "", MyOpenCommand, Microsoft.Win32.RegistryValueKind.String)
 
                     MyLine = MyExt + " created"
 
@@ -97,7 +97,7 @@ Public Class f_Settings
             Next
             ' The "*" key adds the viewer's verb to the context menu of every file type.
             Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("*\shell\BravoVel Tamara Viewer\command").Close()
-            My.Computer.Registry.SetValue("HKEY_CLASSES_ROOT\*\shell\BravoVel Tamara Viewer\command", "", MyFinalClass, Microsoft.Win32.RegistryValueKind.String)
+            My.Computer.Registry.SetValue("HKEY_CLASSES_ROOT\*\shell\BravoVel Tamara Viewer\command", "", MyOpenCommand, Microsoft.Win32.RegistryValueKind.String)
         End If
     End Sub
 
