@@ -547,12 +547,12 @@ Public Class f_USLCC_Matching
                 Select Case MsgBox("The file has a different local setting." & vbCrLf & "Change?", MsgBoxStyle.YesNoCancel)
                     Case MsgBoxResult.Yes
                         '-- should switch field & date separtors
-                        tsDateFormat.SelectedIndex = CInt(Val(tsDateFormat.SelectedIndex - 1)) * -1
+                        tsDateFormat.SelectedIndex = (tsDateFormat.SelectedIndex - 1) * -1
                         ' Each index flips between 0 and 1. Setting SelectedIndex raises
                         ' SelectedIndexChanged, which updates the separators and date part order.
                         ' That is why the header is split again only after both flips. The new
                         ' split is not checked for length again.
-                        tsFieldSeparator.SelectedIndex = CInt(Val(tsFieldSeparator.SelectedIndex - 1)) * -1
+                        tsFieldSeparator.SelectedIndex = (tsFieldSeparator.SelectedIndex - 1) * -1
                         sCol = Split(sLine, MyFieldSeparator)
                     Case MsgBoxResult.Cancel, MsgBoxResult.Abort, MsgBoxResult.Ignore, MsgBoxResult.No
                         Exit Sub
