@@ -148,7 +148,6 @@ Public Class f_FilesList
             My.Computer.FileSystem.DeleteFile(TmpPath)
         ElseIf e.Data.GetDataPresent(GetType(List(Of String))) Then
             'Check for DragDrop from internal Browser
-            '--- Use generic lists and introduce the System.Collections.Generic namespace.
             Try
 
                 Dim FilesToRead As New List(Of String)
