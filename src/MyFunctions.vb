@@ -316,7 +316,7 @@ Module MyFunctions
     ''' </summary>
     Public Function CF_HTML(ByVal frm As Form, ByVal FileName As String) As Boolean
 
-        Dim DetailGrid, HeaderGrid, TrailerGrid As DataGridView
+        Dim DetailGrid, HeaderGrid As DataGridView
         'Deklarationen (HTML)
         '---------------------
         'Header Grid
@@ -326,10 +326,6 @@ Module MyFunctions
         'Detail Grid
         '------------
         DetailGrid = RealDataGrid(frm, "lstDetail")
-
-        'Trailer Grid
-        '-------------
-        TrailerGrid = CType(frm.Controls("lstTrailer"), DataGridView)
 
         'Declarations 
         'FOR HTML  
@@ -1067,7 +1063,6 @@ Module MyFunctions
         'used to go to transaction count number
 
         Dim FoundCase As Boolean
-        Dim ListMDI As Form = f_Main.ActiveMdiChild
 
         If IsNumeric(SearchString) Then
 
@@ -1378,11 +1373,10 @@ Module MyFunctions
                     dgv = RealDataGrid(MyForm, "lstDetail")
             End Select
 
-            Dim VisibleCounter, InvisibleCounter, RowVisibleFirst As Integer
+            Dim VisibleCounter, InvisibleCounter As Integer
 
             VisibleCounter = 0
             InvisibleCounter = 0
-            RowVisibleFirst = 0
 
             Try
                 'option 0 is normal display
@@ -1405,7 +1399,6 @@ Module MyFunctions
                             If MyRow.Cells(0).Style.BackColor = MyColor Then
                                 MyRow.Visible = True
                                 VisibleCounter = VisibleCounter + 1
-                                If RowVisibleFirst = 0 Then RowVisibleFirst = MyRow.Index
 
                             Else
                                 MyRow.Visible = False
@@ -3003,13 +2996,13 @@ Module MyFunctions
 
         Dim ChangingLine As Byte() = UTF8StringToBytes(LineString)
         Dim MyBytearray() As Byte
-        Dim DotNetCounter As Integer
-        DotNetCounter = 0
+        Dim ByteCounter As Integer
+        ByteCounter = 0
         ReDim MyBytearray(ColumnLength - 1)
 
         For MyPointer As Integer = id To id + ColumnLength - 1
-            MyBytearray(DotNetCounter) = ChangingLine(MyPointer)
-            DotNetCounter += 1
+            MyBytearray(ByteCounter) = ChangingLine(MyPointer)
+            ByteCounter += 1
         Next
 
         Return UTF8BytesToString(MyBytearray)
