@@ -1,4 +1,4 @@
-''' <summary>J14: values changed for many rows through the change dialog.</summary>
+''' <summary>Values changed for many rows through the change dialog.</summary>
 Public Class ChangeValueTests
 
     ''' <summary>A click in the record window's rows, then tsmChangeValue opens the change dialog.</summary>

@@ -1,5 +1,5 @@
 
-''' <summary>J18: the explorer window.</summary>
+''' <summary>The explorer window.</summary>
 Public Class ExplorerTests
 
     Private Shared Function OpenExplorer(ByVal main As f_Main, ByVal folder As String) As f_OpenFile

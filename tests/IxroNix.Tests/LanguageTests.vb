@@ -1,4 +1,4 @@
-''' <summary>J23: the language choice and the administrator's encoding choice.</summary>
+''' <summary>The language choice and the administrator's encoding choice.</summary>
 Public Class LanguageTests
 
     Private Shared ReadOnly S As Global.IxroNix.My.MySettings = Global.IxroNix.My.MySettings.Default

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>J22: US LCC matching of the active record window against a PICT CSV.</summary>
+''' <summary>US LCC matching of the active record window against a PICT CSV.</summary>
 Public Class LccMatchingTests
 
     Private Shared ReadOnly S As Global.IxroNix.My.MySettings = Global.IxroNix.My.MySettings.Default

@@ -1,4 +1,4 @@
-''' <summary>J1–J3, J24: record files read at the start, from the open dialog, dropped on the list; cancel.</summary>
+''' <summary>Record files read at the start, from the open dialog, dropped on the list; cancel.</summary>
 Public Class ReadTests
 
     Private Shared Function Fit(ByVal s As String, ByVal n As Integer) As String
@@ -38,7 +38,7 @@ Public Class ReadTests
     End Sub
 
     <Fact>
-    Public Sub J1_FileOnTheCommandLineIsReadAndItsWindowShownInFront()
+    Public Sub FileOnTheCommandLineIsReadAndItsWindowShownInFront()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim file = Ui.TempFile("start14.txt", Lines(H14("SINGLE01"), D14("4111111111111111"), D14("4012888888881881"), T14(2)))
@@ -56,7 +56,7 @@ Public Class ReadTests
     End Sub
 
     <Fact>
-    Public Sub J2_ReadButtonReadsTheChosenFilesOneRowPerLogicalFile()
+    Public Sub ReadButtonReadsTheChosenFilesOneRowPerLogicalFile()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim f14 = Ui.TempFile("a14.txt", TwoLogical14())
@@ -83,7 +83,7 @@ Public Class ReadTests
     End Function
 
     <Fact>
-    Public Sub J3_FilesAndFoldersDroppedOnTheListAreRead()
+    Public Sub FilesAndFoldersDroppedOnTheListAreRead()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim dropped = Ui.TempFile("drop14.txt", Lines(H14("DROPFILE"), D14("4111111111111111"), T14(1)))
@@ -107,7 +107,7 @@ Public Class ReadTests
     End Sub
 
     <Fact>
-    Public Sub J24_CancelStopsARunningRead()
+    Public Sub CancelStopsARunningRead()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim many As New List(Of String) From {H14("LONGFILE")}
@@ -142,7 +142,7 @@ Public Class ReadTests
     End Function
 
     <Fact>
-    Public Sub J2_VersionGivesWindowAndLineLength_UnknownVersionGivesTheError()
+    Public Sub VersionGivesWindowAndLineLength_UnknownVersionGivesTheError()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim v12 = Ui.TempFile("v12.txt", Lines(H13("P12", "V01.20"), D13("4111111111111111", 600), T13(1)))
@@ -162,7 +162,7 @@ Public Class ReadTests
     End Sub
 
     <Fact>
-    Public Sub J2_WrongLengthsFittedAndMarked_LogicalFilesSplit_EarlyCommentsGoToTheFirst()
+    Public Sub WrongLengthsFittedAndMarked_LogicalFilesSplit_EarlyCommentsGoToTheFirst()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main = Ui.StartMain(Ui.TempFile("two14.txt", TwoLogical14()))

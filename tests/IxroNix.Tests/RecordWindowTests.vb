@@ -1,4 +1,4 @@
-''' <summary>J7–J12: the record windows' own work on files read as the program reads them.</summary>
+''' <summary>The record windows' own work on files read as the program reads them.</summary>
 Public Class RecordWindowTests
 
     Private Shared Function F(ByVal v As String, ByVal n As Integer, Optional ByVal num As Boolean = False) As String
@@ -94,7 +94,7 @@ Public Class RecordWindowTests
     End Sub
 
     <Fact>
-    Public Sub J7_ServiceDescriptionSplitsTheRowAndWritesEditsBack_CommentJumpsToItsRow()
+    Public Sub ServiceDescriptionSplitsTheRowAndWritesEditsBack_CommentJumpsToItsRow()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main As f_Main = Nothing
@@ -125,7 +125,7 @@ Public Class RecordWindowTests
     ''' in 1.3), and a 1.3 window takes T13SD_B for a "B" file, T13SD_N for any other.
     ''' </summary>
     <Fact>
-    Public Sub J7_LayoutsFillTheFieldAndFollowTheFileType()
+    Public Sub LayoutsFillTheFieldAndFollowTheFileType()
         For Each sdLayout In {Tuple.Create(My.Resources.T14SD, 270), Tuple.Create(My.Resources.T13SD_B, 31), Tuple.Create(My.Resources.T13SD_N, 31)}
             Dim sizes = sdLayout.Item1.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) l.Split(";"c)) _
                 .GroupBy(Function(p) p(0), Function(p) CInt(p(3)))
@@ -150,7 +150,7 @@ Public Class RecordWindowTests
     End Sub
 
     <Fact>
-    Public Sub J8_EditedCellsAreValidatedByType_CheckMarksAll_CorrectionsCanBeDisabled()
+    Public Sub EditedCellsAreValidatedByType_CheckMarksAll_CorrectionsCanBeDisabled()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main As f_Main = Nothing
@@ -179,7 +179,7 @@ Public Class RecordWindowTests
 
     ''' <summary>The field types: A upper-cased and padded, N zero-filled, D a real yyyyMMdd date.</summary>
     <Fact>
-    Public Sub J8_FieldValidationByType()
+    Public Sub FieldValidationByType()
         Ui.Run(Sub()
                    Using g As New DataGridView
                        g.Columns.Add("c", "c")
@@ -210,7 +210,7 @@ Public Class RecordWindowTests
     End Sub
 
     <Fact>
-    Public Sub J9_RowsAndCellsAreMarked_OnlyMarkedRowsShown_SelectedRowsDeleted()
+    Public Sub RowsAndCellsAreMarked_OnlyMarkedRowsShown_SelectedRowsDeleted()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main As f_Main = Nothing
@@ -242,7 +242,7 @@ Public Class RecordWindowTests
     End Sub
 
     <Fact>
-    Public Sub J10_FilterMenuOffersTheColumnsValuesAndShowsOnlyTheChosenRows()
+    Public Sub FilterMenuOffersTheColumnsValuesAndShowsOnlyTheChosenRows()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main As f_Main = Nothing
@@ -316,7 +316,7 @@ Public Class RecordWindowTests
     End Sub
 
     <Fact>
-    Public Sub J11_EmptyColumnsHidden_CardColumnFrozen_WidthsFitted_GridColours()
+    Public Sub EmptyColumnsHidden_CardColumnFrozen_WidthsFitted_GridColours()
         Dim saved As Color = My.Settings.GridColor
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
@@ -351,7 +351,7 @@ Public Class RecordWindowTests
     End Sub
 
     <Fact>
-    Public Sub J12_SumOfSelectedAmountsAndOfTheColumn_DistinctCards()
+    Public Sub SumOfSelectedAmountsAndOfTheColumn_DistinctCards()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main As f_Main = Nothing
@@ -378,7 +378,7 @@ Public Class RecordWindowTests
     End Sub
 
     <Fact>
-    Public Sub J12_OneCellInAOneRowWindowSumsItsColumn()
+    Public Sub OneCellInAOneRowWindowSumsItsColumn()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main = Ui.StartMain(Ui.TempFile("b.txt", RecordData.File13("B", "123456789012", Detail13("A", "4111111111111111", "SMITH", "+", 500))),

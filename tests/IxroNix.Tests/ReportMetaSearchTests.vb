@@ -1,4 +1,4 @@
-''' <summary>J15 processing report, J16 meta file, J17 special search.</summary>
+''' <summary>Processing report, meta file and special search.</summary>
 Public Class ReportMetaSearchTests
 
     Private Const Rows4 As Integer = 4

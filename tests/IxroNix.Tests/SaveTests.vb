@@ -70,7 +70,7 @@ Friend Module RecordData
 
 End Module
 
-''' <summary>J13: the record window saved as record file, CSV and Excel sheet.</summary>
+''' <summary>The record window saved as record file, CSV and Excel sheet.</summary>
 Public Class SaveTests
 
     ''' <summary>The saved file, read as f_Main reads one, gives the window's header, rows and trailer.</summary>

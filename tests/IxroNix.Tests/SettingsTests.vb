@@ -1,4 +1,4 @@
-''' <summary>J21: the settings window (user settings and file-extension associations).</summary>
+''' <summary>The settings window (user settings and file-extension associations).</summary>
 Public Class SettingsTests
 
     Private Shared ReadOnly S As Global.IxroNix.My.MySettings = Global.IxroNix.My.MySettings.Default

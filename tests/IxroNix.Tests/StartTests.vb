@@ -1,4 +1,4 @@
-''' <summary>J1: the start, the file list window and the end.</summary>
+''' <summary>The start, the file list window and the end.</summary>
 Public Class StartTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>J19: the internal viewer; J20: the external editor.</summary>
+''' <summary>The internal viewer and the external editor.</summary>
 Public Class ViewerTests
 
     ''' <summary>A folder outside the temporary one, whose files the list keeps with their path.</summary>

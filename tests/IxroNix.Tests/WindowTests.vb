@@ -1,4 +1,4 @@
-''' <summary>J4–J6: show and arrange the record windows, remove logical files, search and go to row.</summary>
+''' <summary>Show and arrange the record windows, remove logical files, search and go to row.</summary>
 Public Class WindowTests
 
     Private Shared Function StartWithTwo(ByVal boxes As DialogAnswerer) As f_Main
@@ -24,7 +24,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J4_ListRowsOpenWindowsThatAreSwitchedHiddenAndTiled()
+    Public Sub ListRowsOpenWindowsThatAreSwitchedHiddenAndTiled()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main = StartWithTwo(boxes)
@@ -68,7 +68,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J4_TheListInFrontOffersItsButtonsAndNoRecordWindowItems()
+    Public Sub TheListInFrontOffersItsButtonsAndNoRecordWindowItems()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main = StartWithTwo(boxes)
@@ -98,7 +98,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J9_EachRecordWindowKeepsItsOwnMarkColourShowChoiceAndCorrectionMode()
+    Public Sub EachRecordWindowKeepsItsOwnMarkColourShowChoiceAndCorrectionMode()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main = StartWithTwo(boxes)
@@ -142,7 +142,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J5_DeleteRemovesTheSelectedLogicalFileAndHidesItsWindow()
+    Public Sub DeleteRemovesTheSelectedLogicalFileAndHidesItsWindow()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main = StartWithTwo(boxes)
@@ -161,7 +161,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J6_SearchMarksRowsCellsAndListRowsThenClearsThem()
+    Public Sub SearchMarksRowsCellsAndListRowsThenClearsThem()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main = StartWithTwo(boxes)
@@ -187,7 +187,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J6_GoToRowSelectsTheRowOrSaysNotNumericOrNotFound()
+    Public Sub GoToRowSelectsTheRowOrSaysNotNumericOrNotFound()
         Ui.Run(Sub()
                    Using boxes As New DialogAnswerer
                        Dim main = StartWithTwo(boxes)
