@@ -30,6 +30,12 @@ Public Module Ui
                          For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                              f.Dispose()
                          Next
+                         ' A new start has no menu open. Mono keeps the handlers of drop-downs left open when
+                         ' their window closed, and a later click or maximize calls them on their removed
+                         ' owner: NullReferenceException, after which Mono closes all forms.
+                         For Each tracker In {"AppClicked", "AppFocusChange"}
+                             GetType(ToolStripManager).GetField(tracker, BindingFlags.Static Or BindingFlags.NonPublic)?.SetValue(Nothing, Nothing)
+                         Next
                          finished.Set()
                      End Try
                  End Sub)
