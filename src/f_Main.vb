@@ -1087,7 +1087,7 @@ Public Class f_Main
     ''' </summary>
     Private Sub tsbtnMetaFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbtnMetaFile.Click
 
-        Dim MyMetaFileName As String
+        Dim MyMetaLine As String
         Dim MyFileNameList As New List(Of String)
 
         Cursor = Cursors.WaitCursor
@@ -1112,8 +1112,8 @@ Public Class f_Main
 
                     Application.DoEvents()
 
-                    MyMetaFileName = MyMetaFile.ReadLine
-                    If MyMetaFileName <> "TAMARA Metafile" Then
+                    MyMetaLine = MyMetaFile.ReadLine
+                    If MyMetaLine <> "TAMARA Metafile" Then
                         MsgBox(My.Resources.MsgNoMetaFile, MsgBoxStyle.Exclamation, "Meta File")
                         MyMetaFile.Dispose()
                         ' Jumping to ResetCursor skips the idle message box below.
@@ -1123,9 +1123,9 @@ Public Class f_Main
                     Dim MyListDetailMeta As DataGridView = RealDataGrid(ActiveMdiChild, "lstDetail")
 
                     Do Until MyMetaFile.EndOfStream
-                        MyMetaFileName = MyMetaFile.ReadLine
-                        If MyMetaFileName.StartsWith("Filename=") Then
-                            MyFileNameList.Add(MyMetaFileName.Substring(9))
+                        MyMetaLine = MyMetaFile.ReadLine
+                        If MyMetaLine.StartsWith("Filename=") Then
+                            MyFileNameList.Add(MyMetaLine.Substring(9))
                         End If
                     Loop
                     MyMetaFile.Dispose()
