@@ -30,7 +30,7 @@ Public Class f_TamaChangePop
             ' throws and ErrMsg reports it.
             MyForm = Application.OpenForms("f_Main").ActiveMdiChild
             MyGrid = RealDataGrid(MyForm, "lstDetail")
-            If chkServiceDescription.Checked Then
+            If chkServiceDescription.Checked And MyForm.Name = "f_TamaShow14" Then
                 FillList("lstServiceDescription")
             Else
                 FillList("lstDetail")
@@ -132,7 +132,7 @@ Public Class f_TamaChangePop
             End If
 
 
-            If chkServiceDescription.Checked Then
+            If chkServiceDescription.Visible And chkServiceDescription.Checked Then
                 ServiceDescSize = DirectCast(dgvValue.Columns(lstFieldNames.SelectedIndex), DataGridViewTextBoxColumn).MaxInputLength
                 CompleteChain = New StringBuilder(270)  ''maximum length of Service Description
 

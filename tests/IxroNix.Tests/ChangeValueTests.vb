@@ -177,6 +177,18 @@ Public Class ChangeValueTests
                        Assert.Equal(-1, pop.lstFieldNames.SelectedIndex)
                        Assert.NotEmpty(pop.lstFieldNames.Items)
                        Assert.Equal(2, boxes.Seen.Count)
+                       ' "Service description" ticked on the 1.4 window, then the 1.3 window in front: its own fields are listed and changed.
+                       pop.chkServiceDescription.Checked = True
+                       Activate(t13)
+                       RaiseActivated(pop)
+                       Ui.Pump()
+                       Apply(pop, pop.dgvValue.Columns("TRAVELLER_NAME").Index, "Newman", True, False)
+                       Assert.Equal("NEWMAN".PadRight(30), CStr(Grid(t13, "lstDetail").Rows(0).Cells("TRAVELLER_NAME").Value))
+                       ' back on the 1.4 window the tick holds and the sub-fields are listed
+                       Activate(t14)
+                       RaiseActivated(pop)
+                       Ui.Pump()
+                       Assert.Equal(Grid(t14, "lstServiceDescription").Rows.Count, pop.lstFieldNames.Items.Count)
                        pop.Close()
                        Finish(main)
                    End Using
