@@ -1303,6 +1303,8 @@ Module MyFunctions
         'Delivers nothing - concentrates on selection activities
 
         Mydgv.SuspendLayout()
+        ' A click into another record window comes before f_Main follows it when idle.
+        CType(Mydgv.FindForm.MdiParent, f_Main).FollowActiveChild(Mydgv, EventArgs.Empty)
 
         ' Negative indices come from header clicks and are ignored. Column 0 toggles the
         ' PowderBlue row mark; any other column toggles the Orange cell mark.

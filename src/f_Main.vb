@@ -100,7 +100,7 @@ Public Class f_Main
     ''' window keeps its own colour, row choice and correction mode: when another record window comes
     ''' to the front, the one left last stores them from tsSelection and the new one loads its own.
     ''' </summary>
-    Private Sub FollowActiveChild(ByVal sender As Object, ByVal e As EventArgs)
+    Friend Sub FollowActiveChild(ByVal sender As Object, ByVal e As EventArgs)
         If ActiveMdiChild Is ListForm And Not tsMain.Items.ContainsKey("tsbtnRead") Then EnableItems(False)
         If TAMForms.Contains(ActiveMdiChild) And Not tsMain.Items.ContainsKey("tsbtnColor") Then EnableItems(True)
         If Not TAMForms.Contains(ActiveMdiChild) Or ActiveMdiChild Is LastRecordWindow Then Exit Sub
