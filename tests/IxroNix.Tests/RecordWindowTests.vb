@@ -238,8 +238,7 @@ Public Class RecordWindowTests
                        ' The first click into another window marks by that window's colour: this one Blue, a 1.3 window Orange.
                        Call New c_ReadFiles().ReadFile_Step_2(File13("B"), True)
                        Dim w13 = main.TAMForms(1)
-                       w13.Activate()
-                       Ui.Pump()
+                       Activate(w13)
                        main.tsOrange.PerformClick()
                        Ui.Pump()
                        w.Activate()
